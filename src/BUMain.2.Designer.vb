@@ -1,7 +1,7 @@
-Imports TORTERIO.ADGV
+Imports ISH.ADGV
 
 Partial Class BUMain
-    Inherits TORTERIO.PlugInLib.AbstractPlugInUC
+    Inherits ISH.PlugInLib.AbstractPlugInUC
 
     Friend WithEvents toolTipMain As System.Windows.Forms.ToolTip
     Friend WithEvents errPro As System.Windows.Forms.ErrorProvider

@@ -3,49 +3,49 @@ Imports System
 Imports System.Data
 Imports System.Xml
 Imports System.Windows.Forms
-Imports TORTERIO.XMLStructure
-Imports TORTERIO.XMLStructure.XMLProject
-Imports TORTERIO.XMLStructure.XMLDatabase
-Imports TORTERIO.XMLStructure.XMLDatabaseFields
-Imports TORTERIO.XMLStructure.XMLIntegrity
-Imports TORTERIO.XMLStructure.XMLOrganisation
-Imports TORTERIO.XMLStructure.XMLReports
-Imports TORTERIO.XMLStructure.XMLDocument
-Imports TORTERIO.XMLStructure.XMLDocumentCategories
-Imports TORTERIO.XMLStructure.XMLDocumentWords
-Imports TORTERIO.XMLStructure.XMLSQLStatements
-Imports TORTERIO.XMLStructure.XMLSQLActions
-Imports TORTERIO.XMLStructure.XMLSQLSubQueries
-Imports TORTERIO.XMLStructure.XMLSQLFilters
-Imports TORTERIO.XMLStructure.XMLSQLJoins
-Imports TORTERIO.XMLStructure.XMLSQLJoinFields
-Imports TORTERIO.XMLStructure.XMLSQLCalculatedFields
-Imports TORTERIO.XMLStructure.XMLLayouts
-Imports TORTERIO.XMLStructure.XMLModules
-Imports TORTERIO.XMLStructure.XMLForms
-Imports TORTERIO.XMLStructure.XMLFormParts
-Imports TORTERIO.XMLStructure.XMLFormPartDependency
-Imports TORTERIO.XMLStructure.XMLFormPartStandAlone
-Imports TORTERIO.XMLStructure.XMLFormFields
-Imports TORTERIO.XMLStructure.XMLUserGroup
-Imports TORTERIO.XMLStructure.XMLCommandLines
-Imports TORTERIO.XMLStructure.enumCrypt
-Imports TORTERIO.XMLStructure.XMLAssistantObjects
-Imports TORTERIO.XMLStructure.XMLAssistantNodes
-Imports TORTERIO.XMLStructure.XMLAssistantGraphNodes
-Imports TORTERIO.XMLStructure.XMLNoticeFields
-Imports TORTERIO.BLL
-Imports TORTERIO.BLL.FMDocuments
-Imports TORTERIO.BLL.DRARALIO
-Imports TORTERIO.BLL.FMDocumentCategories
-Imports TORTERIO.BLL.FMDocumentWords
-Imports TORTERIO.BLL.FMXMLProjects
-Imports TORTERIO.TORTERIO2DEngine
-Imports TORTERIO.TORTERIO2DEngine.TORTERIOGraphObjects
-Imports TORTERIO.PlugInLib
+Imports ISH.XMLStructure
+Imports ISH.XMLStructure.XMLProject
+Imports ISH.XMLStructure.XMLDatabase
+Imports ISH.XMLStructure.XMLDatabaseFields
+Imports ISH.XMLStructure.XMLIntegrity
+Imports ISH.XMLStructure.XMLOrganisation
+Imports ISH.XMLStructure.XMLReports
+Imports ISH.XMLStructure.XMLDocument
+Imports ISH.XMLStructure.XMLDocumentCategories
+Imports ISH.XMLStructure.XMLDocumentWords
+Imports ISH.XMLStructure.XMLSQLStatements
+Imports ISH.XMLStructure.XMLSQLActions
+Imports ISH.XMLStructure.XMLSQLSubQueries
+Imports ISH.XMLStructure.XMLSQLFilters
+Imports ISH.XMLStructure.XMLSQLJoins
+Imports ISH.XMLStructure.XMLSQLJoinFields
+Imports ISH.XMLStructure.XMLSQLCalculatedFields
+Imports ISH.XMLStructure.XMLLayouts
+Imports ISH.XMLStructure.XMLModules
+Imports ISH.XMLStructure.XMLForms
+Imports ISH.XMLStructure.XMLFormParts
+Imports ISH.XMLStructure.XMLFormPartDependency
+Imports ISH.XMLStructure.XMLFormPartStandAlone
+Imports ISH.XMLStructure.XMLFormFields
+Imports ISH.XMLStructure.XMLUserGroup
+Imports ISH.XMLStructure.XMLCommandLines
+Imports ISH.XMLStructure.enumCrypt
+Imports ISH.XMLStructure.XMLAssistantObjects
+Imports ISH.XMLStructure.XMLAssistantNodes
+Imports ISH.XMLStructure.XMLAssistantGraphNodes
+Imports ISH.XMLStructure.XMLNoticeFields
+Imports ISH.BLL
+Imports ISH.BLL.FMDocuments
+Imports ISH.BLL.LROOE
+Imports ISH.BLL.FMDocumentCategories
+Imports ISH.BLL.FMDocumentWords
+Imports ISH.BLL.FMXMLProjects
+Imports ISH.ISH2DEngine
+Imports ISH.ISH2DEngine.ISHGraphObjects
+Imports ISH.PlugInLib
 
 Partial Public Class BUMain
-    Inherits TORTERIO.PlugInLib.AbstractPlugInUC
+    Inherits ISH.PlugInLib.AbstractPlugInUC
 
     ''' <summary>
     ''' Caches and the report-window map are created before InitializeComponent, so designer-raised
@@ -62,8 +62,8 @@ Partial Public Class BUMain
 
         ' Two policies are kept: one for the whole screen and one, under its own name, for issuing
         ' and returning books.
-        m_SecPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicy(ProvidedName)
-        m_SecPol_EingabeAusgabe = DRARALIOSecurityProvider.GetInheritedSecPolicy(ProvidedName_EingabeAusgabe)
+        m_SecPolicy = LROOESecurityProvider.GetInheritedSecPolicy(ProvidedName)
+        m_SecPol_EingabeAusgabe = LROOESecurityProvider.GetInheritedSecPolicy(ProvidedName_EingabeAusgabe)
         hlp.InitializeHelpNamespaceFromType(GetType(BUMain))
     End Sub
 
@@ -175,8 +175,8 @@ Partial Public Class BUMain
 
             ' This passes the graph objects already selected in the open document, so the screen
             ' starts in step with that selection instead of waiting for the next change.
-            If Not TORTERIO.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc Is Nothing AndAlso Not TORTERIO.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc.GraphDoc Is Nothing Then
-                SelectedGraphElementsChanged(TORTERIO.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc.GraphDoc.SelectedObjects)
+            If Not ISH.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc Is Nothing AndAlso Not ISH.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc.GraphDoc Is Nothing Then
+                SelectedGraphElementsChanged(ISH.XMLStructure.XMLDocument.XMLDoc.CurrentXMLDoc.GraphDoc.SelectedObjects)
             End If
         End If
     End Sub

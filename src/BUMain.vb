@@ -1,24 +1,24 @@
-Imports TORTERIO
-Imports TORTERIO.BLL
-Imports TORTERIO.PlugInLib
-Imports TORTERIO.XMLStructure
-Imports TORTERIO.TORTERIO2DEngine
-Imports TORTERIO.XMLStructure.Interfaces.XMLInterfaces
-Imports TORTERIO.TORTERIO2DEngine.TORTERIOGraphObjects
-Imports TORTERIO.BLL.InterfaceDefinitions
-Imports TORTERIO.BLL.DRARALIO
+Imports ISH
+Imports ISH.BLL
+Imports ISH.PlugInLib
+Imports ISH.XMLStructure
+Imports ISH.ISH2DEngine
+Imports ISH.XMLStructure.Interfaces.XMLInterfaces
+Imports ISH.ISH2DEngine.ISHGraphObjects
+Imports ISH.BLL.InterfaceDefinitions
+Imports ISH.BLL.LROOE
 Imports RKVView.BLL
 Imports GarlaRen.Layout
-Imports DRARALIOSecure
+Imports LROOESecure
 Imports System.Data.SqlClient.SqlDataReader
-Imports DRARALIOSecure.LROSecurity
-Imports TORTERIO.ADGV
+Imports LROOESecure.LROSecurity
+Imports ISH.ADGV
 Imports Microsoft.Reporting.WinForms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 <PlugInInfo("Büchermanagement", False, "Büchermanagement")>
 <SecurityInfo({"Buechermanagement"})>
 Partial Public Class BUMain
-    Inherits TORTERIO.PlugInLib.AbstractPlugInUC
+    Inherits ISH.PlugInLib.AbstractPlugInUC
 
     'UserControl überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -38,17 +38,17 @@ Partial Public Class BUMain
     'Wird vom Windows Form-Designer benötigt.
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents dgPersonal As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgPersonal As ISH.ISH_DataGridView
     Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
     Friend WithEvents Label5 As Label
-    Friend WithEvents dgBuecherauflistung As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgBuecherauflistung As ISH.ISH_DataGridView
     Friend WithEvents Panel1 As Panel
     Friend WithEvents cmdPersRuckgabe As Button
     Friend WithEvents TableLayoutPanel2 As TableLayoutPanel
     Friend WithEvents FlowLayoutPanel5 As FlowLayoutPanel
-    Friend WithEvents DataGridFilterBox1 As TORTERIO.DataGridFilterBox
+    Friend WithEvents DataGridFilterBox1 As ISH.DataGridFilterBox
     Friend WithEvents lbAnzahl As Label
-    Friend WithEvents filterboxBuch As TORTERIO.DataGridFilterBox
+    Friend WithEvents filterboxBuch As ISH.DataGridFilterBox
     Friend WithEvents chkAusgebbareBuecher As CheckBox
     Friend WithEvents cmsReportPers As ContextMenuStrip
     Friend WithEvents cmnuReportAusgabePerson As ToolStripMenuItem
@@ -88,17 +88,17 @@ Partial Public Class BUMain
     Friend WithEvents colBibliothek As DataGridViewTextBoxColumn
     Friend WithEvents colGeloescht As DataGridViewCheckBoxColumn
     Friend WithEvents colSpan As DataGridViewTextBoxColumn
-    Friend WithEvents hlp As TORTERIO.BLL.TORTERIOHelpProvider
+    Friend WithEvents hlp As ISH.BLL.ISHHelpProvider
 
 
 #Region "Variables"
 
 
-    Private m_SelectedGraphNode As TORTERIOGraphNode
+    Private m_SelectedGraphNode As ISHGraphNode
     Private m_EventsEnabled As Boolean
-    Private m_ds As TORTERIODataSource
-    Private m_SecPolicy As DRARALIOSecurityPolicy
-    Private m_SecPol_EingabeAusgabe As DRARALIOSecurityPolicy
+    Private m_ds As ISHDataSource
+    Private m_SecPolicy As LROOESecurityPolicy
+    Private m_SecPol_EingabeAusgabe As LROOESecurityPolicy
     Private m_Header As ucHeader
     Private m_Inventar As DataTable
     Private m_Details As ucDetails

@@ -1,16 +1,16 @@
-Imports TORTERIO
-Imports TORTERIO.XMLStructure
+Imports ISH
+Imports ISH.XMLStructure
 
 Public Class FBuchAdd
 
-    Private m_ds As TORTERIODataSource
+    Private m_ds As ISHDataSource
     Private m_BuchAutoID As Integer
 
     Public Property p_neueBucherAnzahl As Integer
     Public Property p_neueBuecherAnzahlBelegexemplar As Integer = 0
     Public Property p_DialogResult As DialogResult = DialogResult.Cancel
 
-    Public Sub New(ds As TORTERIODataSource, BuchID As Integer)
+    Public Sub New(ds As ISHDataSource, BuchID As Integer)
         InitializeComponent()
         m_ds = ds
         m_BuchAutoID = BuchID

@@ -1,11 +1,11 @@
 Imports System.Data.SqlClient
-Imports TORTERIO.BLL.DRARALIO
-Imports TORTERIO.PlugInLib
-Imports DRARALIOSecure
+Imports ISH.BLL.LROOE
+Imports ISH.PlugInLib
+Imports LROOESecure
 Public Class FBuchAusgabe
-    Dim m_ds As TORTERIO.XMLStructure.TORTERIODataSource
+    Dim m_ds As ISH.XMLStructure.ISHDataSource
     Dim m_BuchAutoID As Integer
-    Sub New(ds As TORTERIO.XMLStructure.TORTERIODataSource, BuchAutoId As Integer)
+    Sub New(ds As ISH.XMLStructure.ISHDataSource, BuchAutoId As Integer)
         Try
             InitializeComponent()
             m_ds = ds
@@ -16,7 +16,7 @@ Public Class FBuchAusgabe
             ' ticks it.
             dtpVorlRueckgabeDatum.Value = dtpAusgabe.Value.AddMonths(1)
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim New " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim New " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -31,11 +31,11 @@ Public Class FBuchAusgabe
                     Label4.Text = "Anzahl (max: " & .Item("countFreieBuecher") & ")"
                 End With
             End If
-            lbAusgegebenVon.Text = DRARALIOSecurityProvider.CurrentUser.Name
+            lbAusgegebenVon.Text = LROOESecurityProvider.CurrentUser.Name
             LoadComboVergabetyp()
             LoadcomboFreierText()
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim Laden der Daten " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim Laden der Daten " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -60,13 +60,13 @@ Public Class FBuchAusgabe
             cmbVergabetyp.DataSource = tab
             ' With this customer setting, value 3 is preselected and free entry is switched on.
             ' That fires CheckedChanged, which unchecks and locks the report option.
-            If TORTERIO.PropertyService.[Get](Of String)("RKVView.Costumer", "TORTERIO") = "DRARALIO" Then
+            If ISH.PropertyService.[Get](Of String)("RKVView.Costumer", "TORTERIO") = "DRARALIO" Then
                 cmbVergabetyp.SelectedValue = 3
                 chkFreieEingabe.Checked = True
             End If
 
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim Befüllen der Combo(Vergabetyp) " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim Befüllen der Combo(Vergabetyp) " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
     Private Sub LoadcomboFreierText()
@@ -76,13 +76,13 @@ Public Class FBuchAusgabe
             cbFreieAusgabe.DisplayMember = "VergebenAnText"
             cbFreieAusgabe.DataSource = tab
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim Befüllen der Combo " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim Befüllen der Combo " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
     Private Sub cmdAusgabe_Click(sender As Object, e As EventArgs) Handles cmdAusgabe.Click
         Try
-            Dim dlg As New TORTERIO.BLL.FPersauswahl(m_ds, tbAusgabePers.Tag, 1, TORTERIO.BLL.FPersauswahl.ExternalActions.None)
+            Dim dlg As New ISH.BLL.FPersauswahl(m_ds, tbAusgabePers.Tag, 1, ISH.BLL.FPersauswahl.ExternalActions.None)
             dlg.ShowVirtuellePersonen = False
             dlg.StartPosition = FormStartPosition.CenterParent
             If dlg.ShowSelector(Nothing) = DialogResult.OK Then
@@ -93,7 +93,7 @@ Public Class FBuchAusgabe
                 chkFreieEingabe.Checked = False
             End If
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim Auswählen der Person/Firma " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim Auswählen der Person/Firma " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -164,7 +164,7 @@ Public Class FBuchAusgabe
                                 Dim PersNrs(0) As String
                                 PersNrs(0) = "000000-000-000"
                                 Dim RepPath = PlugInManager.ReportsPath
-                                Dim rptForm As New TORTERIO.BLL.DRARALIO.FReports(RepPath, "BU", PersNrs, m_ds.Connection, "", DRARALIOSecurityProvider.CurrentUser.Name, ReportWindowStyle.WindowNormal, EnumReportAusgabe.Bildschirm)
+                                Dim rptForm As New ISH.BLL.LROOE.FReports(RepPath, "BU", PersNrs, m_ds.Connection, "", LROOESecurityProvider.CurrentUser.Name, ReportWindowStyle.WindowNormal, EnumReportAusgabe.Bildschirm)
                                 rptForm.Filter = FReports.FilterScope.ausserPersonalstelle 'nur zur Dummy Personalstelle setzen sonst Probleme mit dem Namen
                                 ' Semicolons are stripped from the Tag value before it is passed
                                 ' as @PersNr.
@@ -187,7 +187,7 @@ Public Class FBuchAusgabe
                 MsgBox("Sie haben keine Anzahl angegeben." & vbNewLine & " Es ist keine Ausgabe möglich.", vbInformation)
             End If
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim der Ausgabe " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FBuchAusgabe), "Fehler beim der Ausgabe " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click

@@ -1,12 +1,12 @@
 Public Class FBuchRueckgabe
 
 
-    Private m_ds As TORTERIO.XMLStructure.TORTERIODataSource
+    Private m_ds As ISH.XMLStructure.ISHDataSource
     Private m_BuchAutoID As Integer
 
 #Region "Constructor"
 
-    Public Sub New(ByVal ds As TORTERIO.XMLStructure.TORTERIODataSource, ByVal BuchAutoID As Integer)
+    Public Sub New(ByVal ds As ISH.XMLStructure.ISHDataSource, ByVal BuchAutoID As Integer)
         ' Dieser Aufruf ist für Designer erforderlich.
         InitializeComponent()
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
@@ -48,12 +48,12 @@ Public Class FBuchRueckgabe
                 Me.TRVRueckgabe.Nodes.Add(trNode)
             Next
 
-            lbAngenommenVon.Text = DRARALIOSecurityProvider.CurrentUser.Name
+            lbAngenommenVon.Text = LROOESecurityProvider.CurrentUser.Name
             ' Nodes are added unchecked, so at load the button is enabled only by a donated count
             ' above zero.
             CheckNodeCheckedState()
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FBuchRueckgabe), "Fehler beim Laden der Daten " + Chr(13) + Chr(10) + ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FBuchRueckgabe), "Fehler beim Laden der Daten " + Chr(13) + Chr(10) + ex.Message, ex)
         End Try
     End Sub
 
@@ -85,7 +85,7 @@ Public Class FBuchRueckgabe
             MsgBox("Die Rückgabe war erfolgreich", MsgBoxStyle.Information)
             Me.Close()
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FBuchRueckgabe), "Fehler bei der Rückgabe " + Chr(13) + Chr(10) + ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FBuchRueckgabe), "Fehler bei der Rückgabe " + Chr(13) + Chr(10) + ex.Message, ex)
         End Try
     End Sub
 

@@ -37,7 +37,7 @@ Partial Class FPersonBuchRuckgabe
         Me.dtpRueckgabe = New System.Windows.Forms.DateTimePicker()
         Me.lbAngenommenVon = New System.Windows.Forms.Label()
         Me.Panel2 = New System.Windows.Forms.Panel()
-        Me.TRVRueckgabe = New TORTERIO.TORTERIO_TreeView()
+        Me.TRVRueckgabe = New ISH.ISH_TreeView()
         Me.cmbPersauswahl = New System.Windows.Forms.ComboBox()
         Me.cmdAuswahl = New System.Windows.Forms.Button()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -175,7 +175,7 @@ Partial Class FPersonBuchRuckgabe
         '
         Me.Panel1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel1.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel1.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.TableLayoutPanel1.SetColumnSpan(Me.Panel1, 3)
         Me.Panel1.Location = New System.Drawing.Point(3, 33)
         Me.Panel1.Name = "Panel1"
@@ -214,7 +214,7 @@ Partial Class FPersonBuchRuckgabe
         '
         Me.Panel2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Panel2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.AccentColor
+        Me.Panel2.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.AccentColor
         Me.TableLayoutPanel1.SetColumnSpan(Me.Panel2, 3)
         Me.Panel2.Location = New System.Drawing.Point(3, 302)
         Me.Panel2.Name = "Panel2"

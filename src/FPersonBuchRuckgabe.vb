@@ -1,11 +1,11 @@
 Imports System.Windows.Forms.ComboBox
 
 Public Class FPersonBuchRuckgabe
-    Private m_ds As TORTERIO.XMLStructure.TORTERIODataSource
+    Private m_ds As ISH.XMLStructure.ISHDataSource
     Private m_pnr As String = ""
     Private m_FreierText As String = ""
     Private m_closeWindow As Boolean = False
-    Public Sub New(ds As TORTERIO.XMLStructure.TORTERIODataSource, PNR As String, FreierText As String)
+    Public Sub New(ds As ISH.XMLStructure.ISHDataSource, PNR As String, FreierText As String)
 
 
         ' Dieser Aufruf ist für den Designer erforderlich.
@@ -23,7 +23,7 @@ Public Class FPersonBuchRuckgabe
             cmbPersauswahl.ValueMember = "valuemember"
             cmbPersauswahl.DisplayMember = "AusgegebenAn"
             cmbPersauswahl.DataSource = dtPersonen
-            lbAngenommenVon.Text = DRARALIOSecure.DRARALIOSecurityProvider.CurrentUser.Name
+            lbAngenommenVon.Text = LROOESecure.LROOESecurityProvider.CurrentUser.Name
             ' Hooked up only after the data source is bound, so filling the list does not reload
             ' the book tree before the preselection below.
             AddHandler cmbPersauswahl.SelectedIndexChanged, AddressOf cmbPersauswahl_SelectedIndexChanged
@@ -42,7 +42,7 @@ Public Class FPersonBuchRuckgabe
                 Me.Close()
             End If
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler beim Laden der Daten " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler beim Laden der Daten " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -79,7 +79,7 @@ Public Class FPersonBuchRuckgabe
                 Me.Close()
             End If
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler beim Befüllen der Liste(treeview) " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler beim Befüllen der Liste(treeview) " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
@@ -100,7 +100,7 @@ Public Class FPersonBuchRuckgabe
             MsgBox("Die Rückgabe war erfolgreich", MsgBoxStyle.Information)
             Me.Close()
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler bei der Rückgabe " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler bei der Rückgabe " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -110,10 +110,10 @@ Public Class FPersonBuchRuckgabe
 
     Private Sub cmdAuswahl_Click(sender As Object, e As EventArgs) Handles cmdAuswahl.Click
         Try
-            Dim sp As New TORTERIO.BLL.dtSpalten
+            Dim sp As New ISH.BLL.dtSpalten
             sp.AddNeueSpalte("colIdent", "Person", "AusgegebenAn", 180, DataGridViewAutoSizeColumnMode.Fill)
             Dim dtPersonen As DataTable = DBLayer.GetAllePersoneneDieBuecherAusgeborgtHaben(m_ds)
-            Dim f As New TORTERIO.BLL.FAuswahl(m_ds, "Auswahl Personen", Icon.FromHandle(My.Resources.PlugInIcon.GetHicon), "Personensauswahl", dtPersonen, sp, "ausgegebenAn")
+            Dim f As New ISH.BLL.FAuswahl(m_ds, "Auswahl Personen", Icon.FromHandle(My.Resources.PlugInIcon.GetHicon), "Personensauswahl", dtPersonen, sp, "ausgegebenAn")
             f.Width = 550
             f.StartPosition = FormStartPosition.CenterParent
             f.ShowDialog()
@@ -121,7 +121,7 @@ Public Class FPersonBuchRuckgabe
             ' SelectedIndexChanged and reloads the tree.
             cmbPersauswahl.Text = f.AuswahlString
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler bei der Auswahl der Personen " & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler bei der Auswahl der Personen " & ex.Message, ex)
         End Try
     End Sub
 End Class

@@ -1,9 +1,9 @@
-Imports TORTERIO.BLL.FMCommon
-Imports TORTERIO.XMLStructure
-Imports TORTERIO.BLL.FMKostenLayer
-Imports TORTERIO.PlugInLib
-Imports DRARALIOSecure
-Imports TORTERIO.TORTERIO2DEngine.TORTERIOGraphObjects
+Imports ISH.BLL.FMCommon
+Imports ISH.XMLStructure
+Imports ISH.BLL.FMKostenLayer
+Imports ISH.PlugInLib
+Imports LROOESecure
+Imports ISH.ISH2DEngine.ISHGraphObjects
 
 Partial Public Class ucDetails
 
@@ -14,7 +14,7 @@ Partial Public Class ucDetails
     Private WithEvents m_bg As New ComponentModel.BackgroundWorker
 #End Region
 
-    Public Sub New(ds As TORTERIODataSource, SecPol As DRARALIOSecurityPolicy, ModeNew As Boolean, RowTemplate As DataRow, ByVal PluginManager As PlugInManager)
+    Public Sub New(ds As ISHDataSource, SecPol As LROOESecurityPolicy, ModeNew As Boolean, RowTemplate As DataRow, ByVal PluginManager As PlugInManager)
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
 
@@ -31,7 +31,7 @@ Partial Public Class ucDetails
         m_ds = ds
         m_SecPol = SecPol
         ' Lending and return use their own policy, separate from the one passed in.
-        m_SecPol_EingabeAusgabe = DRARALIOSecurityProvider.GetInheritedSecPolicy("Buechermanagement_EingabeAusgabe")
+        m_SecPol_EingabeAusgabe = LROOESecurityProvider.GetInheritedSecPolicy("Buechermanagement_EingabeAusgabe")
         m_ModeNew = ModeNew
         m_PlugInManager = PluginManager
         InitFields(Me)
@@ -120,7 +120,7 @@ Partial Public Class ucDetails
             LoadBerechtigung()
             LoadStrukturAusgabeRueckgabe()
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(ucDetails), "Fehler beim Laden " & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(ucDetails), "Fehler beim Laden " & ex.Message, ex)
         End Try
     End Sub
 
@@ -164,7 +164,7 @@ Partial Public Class ucDetails
                 ' forward loop would skip the row after each removal.
                 For i = dt_ident.Rows.Count - 1 To 0 Step -1
                     Dim r = dt_ident.Rows(i)
-                    Dim sp As DRARALIOSecurityPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("Buechermanagement", r.Item("objid").ToString)
+                    Dim sp As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Buechermanagement", r.Item("objid").ToString)
                     If Not sp.AllowRead Then
                         dt_ident.Rows.RemoveAt(i)
                     End If
@@ -194,7 +194,7 @@ Partial Public Class ucDetails
         Try
             Dim dt As DataTable
             dt = m_ds.RunQuery("SELECT DISTINCT " & Field & " FROM " & Table)
-            TORTERIO.BLL.FMCommon.InsertLeerzeileToDatatable(dt, Field, Field, "keine Auswahl")
+            ISH.BLL.FMCommon.InsertLeerzeileToDatatable(dt, Field, Field, "keine Auswahl")
             ' The filter drops rows with an empty or null value and sorts by the field. SelectRow
             ' picks "keine Auswahl" for null columns, so that entry has to remain in the list.
             Dim dv As New DataView(dt, "Len(" & Field & ")>0", Field, DataViewRowState.CurrentRows)
@@ -217,9 +217,9 @@ Partial Public Class ucDetails
                 ' Only users with a group level of 500 or higher are filtered; lower levels see
                 ' every library.
                 If m_SecPol.GroupLevel >= 500 Then
-                    Dim ids = TORTERIO.BLL.FMCommon.GetGroupIdsByUserID(m_ds, DRARALIOSecurityProvider.CurrentUser.ID)
+                    Dim ids = ISH.BLL.FMCommon.GetGroupIdsByUserID(m_ds, LROOESecurityProvider.CurrentUser.ID)
                     For Each r As DataRow In dt.Rows
-                        Dim sp As DRARALIOSecurityPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicyProjectDependend("Buechermanagement", r.Item("liegid") & "")
+                        Dim sp As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Buechermanagement", r.Item("liegid") & "")
                         ' rechtegruppen is a list separated by semicolons. "3;7" gives "3" and
                         ' "7", and an empty value gives no groups.
                         Dim bibl_groups As String() = r.Item("rechtegruppen").ToString.Split(";".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
@@ -255,7 +255,7 @@ Partial Public Class ucDetails
                 Cmb.DataSource = dt
             End If
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(ucDetails), "Fehler beim laden der Bibliotheken.", ex)
+            ISH.LogHandler.ShowError(GetType(ucDetails), "Fehler beim laden der Bibliotheken.", ex)
         End Try
     End Sub
 
@@ -288,7 +288,7 @@ Partial Public Class ucDetails
                 tabMain.TabPages.Remove(tabAusRueck)
             End If
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(ucDetails), "Fehler bei der Berechtigung " & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(ucDetails), "Fehler bei der Berechtigung " & ex.Message, ex)
         End Try
 
     End Sub
@@ -302,7 +302,7 @@ Partial Public Class ucDetails
             cmbKostenstellen.DataSource = dt
 
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(ucDetails), "Fehler beim Befüllen der Kostenstelle " & vbCrLf & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(ucDetails), "Fehler beim Befüllen der Kostenstelle " & vbCrLf & ex.Message, ex)
         End Try
     End Sub
 
@@ -469,12 +469,12 @@ Partial Public Class ucDetails
                 LoadDatenTabelleAusgaben()
             End If
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(ucDetails), "Fehler bei der RowSelection " & vbCrLf & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(ucDetails), "Fehler bei der RowSelection " & vbCrLf & ex.Message, ex)
         End Try
         m_EnableEvents = True
     End Sub
 
-    Public Sub SelectedGraphElementsChanged(Elements As TORTERIO.TORTERIOCollections.TORTERIOHashArrayList)
+    Public Sub SelectedGraphElementsChanged(Elements As ISH.ISHCollections.ISHHashArrayList)
         ' Room assignment is only allowed for exactly one selected element whose GewerkID is 49.
         If Elements.Count = 1 AndAlso CType(Elements(0), ISHGBase).GewerkID = 49 Then
             cmdSetRoom.Enabled = m_SecPol.AllowWrite

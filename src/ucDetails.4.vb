@@ -1,20 +1,20 @@
-Imports TORTERIO.BLL
-Imports TORTERIO.XMLStructure
-Imports TORTERIO.Localization
+Imports ISH.BLL
+Imports ISH.XMLStructure
+Imports ISH.Localization
 Imports PlugInLib
 Imports RKVViewBLL
-Imports TORTERIO.Security.DataAccess
+Imports ISH.Security.DataAccess
 Imports DocServerLib
-Imports TORTERIO.BLL.Documents
+Imports ISH.BLL.Documents
 Imports System.ComponentModel
 Imports System.ComponentModel.Design
-Imports TORTERIO
-Imports TORTERIO.XMLStructure.XMLDocument
-Imports TORTERIO.TORTERIO2DEngine
-Imports TORTERIO.TORTERIO2DEngine.TORTERIOGraphObjects
-Imports TORTERIO.BLL.DRARALIO
-Imports TORTERIO.BLL.DRARALIO.EnumSet
-Imports TORTERIO.Utilites
+Imports ISH
+Imports ISH.XMLStructure.XMLDocument
+Imports ISH.ISH2DEngine
+Imports ISH.ISH2DEngine.ISHGraphObjects
+Imports ISH.BLL.LROOE
+Imports ISH.BLL.LROOE.EnumSet
+Imports ISH.Utilites
 
 Partial Public Class ucDetails
   Inherits System.Windows.Forms.UserControl
@@ -485,7 +485,7 @@ Partial Public Class ucDetails
   ''' Returns 0 when no document exists. After a failed query the error is shown and the function
   ''' falls through to the default 0, so callers treat it as no picture.
   ''' </summary>
-  Public Shared Function GetDocumentIDByInventarnr(ByVal ds As TORTERIODataSource, ByVal inventarnr As String) As Integer
+  Public Shared Function GetDocumentIDByInventarnr(ByVal ds As ISHDataSource, ByVal inventarnr As String) As Integer
     Try
       Dim sql As String = "select docid from t_doc_ext where categoryid=" & 2085 & " and wid=" & 10 & " and rkv_id='" & Replace(inventarnr, "'", "''") & "'"
       Dim row As DataRow = ds.GetFirstRow(sql)

@@ -1,9 +1,9 @@
-Imports TORTERIO
-Imports TORTERIO.BLL.FMCommon
-Imports TORTERIO.BLL.DRARALIO
-Imports TORTERIO.XMLStructure
-Imports TORTERIO.PlugInLib
-Imports TORTERIO.BLL
+Imports ISH
+Imports ISH.BLL.FMCommon
+Imports ISH.BLL.LROOE
+Imports ISH.XMLStructure
+Imports ISH.PlugInLib
+Imports ISH.BLL
 
 
 Partial Public Class ucDetails
@@ -80,7 +80,7 @@ Partial Public Class ucDetails
             Dim keys(0) As String
             keys(0) = "000000-000-000"
             Dim sReportDirectory As String = PlugInLib.PlugInManager.ReportsPath
-            Dim frmNew As New FReports(sReportDirectory, "BUDirekt", keys, m_ds.Connection, "", DRARALIOSecurityProvider.CurrentUser.Name, ReportWindowStyle.WindowModal, EnumReportAusgabe.EnumRaReportViewer)
+            Dim frmNew As New FReports(sReportDirectory, "BUDirekt", keys, m_ds.Connection, "", LROOESecurityProvider.CurrentUser.Name, ReportWindowStyle.WindowModal, EnumReportAusgabe.EnumRaReportViewer)
 
             With frmNew
                 .Filter = FReports.FilterScope.Primary
@@ -267,15 +267,15 @@ Partial Public Class ucDetails
     Private Sub cmdAddDokumente_Click(sender As Object, e As EventArgs) Handles cmdAddDokumente.Click
         Try
 
-            Dim checkPolicy As DRARALIOSecurityPolicy
+            Dim checkPolicy As LROOESecurityPolicy
 
             ' Abfrage der Berechtigungen
-            checkPolicy = DRARALIOSecurityProvider.GetInheritedSecPolicy("Buechermanagement")
+            checkPolicy = LROOESecurityProvider.GetInheritedSecPolicy("Buechermanagement")
 
             ' Documents are keyed by "Buecher-" plus the inventory number. Dialog write access
             ' comes from the inherited Buechermanagement policy, while the add link and remove
             ' column follow m_SecPol.
-            Dim frmDocuments As TORTERIO.BLL.DRARALIO.FDoc = New FDoc(m_ds, m_PlugInManager, 2085, 15, "Buecher-" & m_Row("invnr"), checkPolicy.AllowWrite)
+            Dim frmDocuments As ISH.BLL.LROOE.FDoc = New FDoc(m_ds, m_PlugInManager, 2085, 15, "Buecher-" & m_Row("invnr"), checkPolicy.AllowWrite)
             frmDocuments.UseDatabaseForDocuments = True
             If m_SecPol.AllowWrite Then
                 frmDocuments.ShowAddLink = True

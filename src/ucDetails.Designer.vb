@@ -116,8 +116,8 @@ Partial Class ucDetails
         Me.cmdBuchAusgabe = New System.Windows.Forms.Button()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.TabellenLayout = New System.Windows.Forms.TableLayoutPanel()
-        Me.dgAusgegeben = New TORTERIO.TORTERIO_DataGridView()
-        Me.dgHistorie = New TORTERIO.TORTERIO_DataGridView()
+        Me.dgAusgegeben = New ISH.ISH_DataGridView()
+        Me.dgHistorie = New ISH.ISH_DataGridView()
         Me.Label30 = New System.Windows.Forms.Label()
         Me.Label31 = New System.Windows.Forms.Label()
         Me.Label37 = New System.Windows.Forms.Label()
@@ -367,7 +367,7 @@ Partial Class ucDetails
         '
         'txtBuchNr
         '
-        Me.txtBuchNr.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.InfoColor
+        Me.txtBuchNr.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.InfoColor
         Me.txtBuchNr.Location = New System.Drawing.Point(279, 18)
         Me.txtBuchNr.Margin = New System.Windows.Forms.Padding(2)
         Me.txtBuchNr.MaxLength = 10
@@ -405,7 +405,7 @@ Partial Class ucDetails
         '
         'txtInventarNr
         '
-        Me.txtInventarNr.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.InfoColor
+        Me.txtInventarNr.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.InfoColor
         Me.txtInventarNr.Location = New System.Drawing.Point(71, 18)
         Me.txtInventarNr.Margin = New System.Windows.Forms.Padding(2)
         Me.txtInventarNr.MaxLength = 30
@@ -519,7 +519,7 @@ Partial Class ucDetails
         '
         'txtRaumId
         '
-        Me.txtRaumId.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.InfoColor
+        Me.txtRaumId.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.InfoColor
         Me.txtRaumId.Location = New System.Drawing.Point(355, 45)
         Me.txtRaumId.Name = "txtRaumId"
         Me.txtRaumId.ReadOnly = True

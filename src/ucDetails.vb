@@ -1,9 +1,9 @@
-Imports TORTERIO.XMLStructure
-Imports TORTERIO.PlugInLib
-Imports TORTERIO.HelperClasses
-Imports TORTERIO.TORTERIO.DataControls
-Imports TORTERIO.TORTERIO
-Imports TORTERIO.FormBLL
+Imports ISH.XMLStructure
+Imports ISH.PlugInLib
+Imports ISH.HelperClasses
+Imports ISH.ISH.DataControls
+Imports ISH.ISH
+Imports ISH.FormBLL
 Imports System.ComponentModel
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
@@ -127,8 +127,8 @@ Partial Public Class ucDetails
     Friend WithEvents lbAnzahlFreieBuecher As Label
     Friend WithEvents Label8 As Label
     Friend WithEvents TabellenLayout As TableLayoutPanel
-    Friend WithEvents dgAusgegeben As TORTERIO.TORTERIO_DataGridView
-    Friend WithEvents dgHistorie As TORTERIO.TORTERIO_DataGridView
+    Friend WithEvents dgAusgegeben As ISH.ISH_DataGridView
+    Friend WithEvents dgHistorie As ISH.ISH_DataGridView
     Friend WithEvents Label30 As Label
     Friend WithEvents Label31 As Label
     Friend WithEvents cmdAddDokumente As Button
@@ -175,11 +175,11 @@ Partial Public Class ucDetails
     ''' changes what all other open panels see.
     ''' </summary>
     Public Shared m_NeuLaden As Boolean = False
-    Private m_ds As TORTERIODataSource
+    Private m_ds As ISHDataSource
 
     Private m_Row As DataRow
-    Private m_SecPol As DRARALIOSecurityPolicy
-    Private m_SecPol_EingabeAusgabe As DRARALIOSecurityPolicy
+    Private m_SecPol As LROOESecurityPolicy
+    Private m_SecPol_EingabeAusgabe As LROOESecurityPolicy
 
     Private m_PlugInManager As PlugInManager
 
