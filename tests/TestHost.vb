@@ -38,8 +38,22 @@ Public Class TestHost
         End Get
     End Property
 
-    ''' <summary>Closes every open message box with Answer and keeps its text.</summary>
+    Private ReadOnly m_DialogActions As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+
+    ''' <summary>Runs Action once on the next open window of type T (a modal dialog the plug-in shows).</summary>
+    Public Sub WhenShown(Of T As Form)(Action As Action(Of T))
+        m_DialogActions.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) Action(CType(f, T))))
+    End Sub
+
+    ''' <summary>Closes every open message box with Answer and keeps its text; hands dialogs to WhenShown.</summary>
     Private Sub m_Timer_Tick(sender As Object, e As EventArgs) Handles m_Timer.Tick
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList
+            Dim handler = m_DialogActions.FirstOrDefault(Function(a) a.Key.IsInstanceOfType(f))
+            If handler.Value IsNot Nothing Then
+                m_DialogActions.Remove(handler)
+                f.BeginInvoke(handler.Value, f)
+            End If
+        Next
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
             Messages.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)) & " " & f.Text)
             f.DialogResult = Answer
