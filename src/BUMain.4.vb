@@ -70,7 +70,8 @@ Partial Public Class BUMain
     End Sub
 
     ''' <summary>
-    ''' Selected is a mode: 0 clears every checkbox, 1 sets every one, 2 inverts each.
+    ''' Selected is a mode: 0 clears every checkbox, 1 sets every one, 2 inverts each (DBNull counts
+    ''' as unchecked).
     ''' </summary>
     Private Sub SelectRows(ByVal Selected As Integer)
 
@@ -89,7 +90,7 @@ Partial Public Class BUMain
             ElseIf Selected = 1 Then
                 drView.Item("SELECTED") = True
             ElseIf Selected = 2 Then
-                drView.Item("SELECTED") = Not drView.Item("SELECTED")
+                drView.Item("SELECTED") = IsDBNull(drView.Item("SELECTED")) OrElse Not drView.Item("SELECTED")
             End If
         Next
 

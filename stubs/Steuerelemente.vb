@@ -12,13 +12,14 @@ Namespace ISH
 
     ''' <summary>
     ''' A text box that filters the rows of the grid bound to a DataTable: a row stays when any of its
-    ''' columns (but ExcludeColumns) holds the typed text; FilterLabel shows the count.
+    ''' columns (but ExcludeColumns) holds the typed text; FilterLabel shows the count. A new data
+    ''' source of the grid is filtered and counted again.
     ''' </summary>
     Public Class DataGridFilterBox
         Inherits TextBox
 
         Private WithEvents m_Timer As New Timer
-        Public Property Datagrid As DataGridView
+        Public WithEvents Datagrid As DataGridView
         Public Property ExcludeColumns As String() = {}
         Public Property FilterLabel As Label
         Public Property FilterPrefix As String
@@ -52,6 +53,10 @@ Namespace ISH
 
         Private Sub m_Timer_Tick(sender As Object, e As EventArgs) Handles m_Timer.Tick
             m_Timer.Stop()
+            ApplyFilter()
+        End Sub
+
+        Private Sub Datagrid_DataSourceChanged(sender As Object, e As EventArgs) Handles Datagrid.DataSourceChanged
             ApplyFilter()
         End Sub
 
