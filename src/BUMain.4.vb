@@ -109,10 +109,10 @@ Partial Public Class BUMain
 
         If dgInv.SelectedRows.Count > 0 Then
             Dim lngSelectedRowIndex As Integer = dgInv.SelectedRows(0).Index
-            ' Walks backwards so each RemoveAt does not shift the indexes still to be visited.
+            ' Walks backwards so each Delete does not shift the indexes still to be visited.
             For i As Integer = dgInv.Rows.Count - 1 To 0 Step -1
                 If dgInv.Rows(i).Index < lngSelectedRowIndex Then
-                    dgInv.Rows.RemoveAt(i)
+                    CType(dgInv.Rows(i).DataBoundItem, DataRowView).Delete()
                 End If
             Next
         End If
@@ -124,7 +124,7 @@ Partial Public Class BUMain
             Dim lngSelectedRowIndex As Integer = dgInv.SelectedRows(0).Index
             For i As Integer = dgInv.Rows.Count - 1 To 0 Step -1
                 If dgInv.Rows(i).Index > lngSelectedRowIndex Then
-                    dgInv.Rows.RemoveAt(i)
+                    CType(dgInv.Rows(i).DataBoundItem, DataRowView).Delete()
                 End If
             Next
         End If

@@ -104,14 +104,15 @@ Public Class BuchlisteTests
     Public Sub ZeilenAbschneidenUndZurueckholen()
         Using host As New TestHost()
             Dim m = host.Main
+            Dim order = Function() String.Join(",", m.dgInv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("InvNr").ToString.Replace("BNR-00", "")))
             m.dgInv.CurrentCell = m.dgInv.Rows(3).Cells(1)
             m.mnuFirstLine.PerformClick()
-            Assert.Equal(6, m.dgInv.Rows.Count)
+            Assert.Equal("04,08,05,02,09,06", order())
             m.dgInv.CurrentCell = m.dgInv.Rows(2).Cells(1)
             m.mnuLastLine.PerformClick()
-            Assert.Equal(3, m.dgInv.Rows.Count)
+            Assert.Equal("04,08,05", order())
             m.mnuUncutLines.PerformClick()
-            Assert.Equal(9, m.dgInv.Rows.Count)
+            Assert.Equal("01,10,03,04,08,05,02,09,06", order())
         End Using
     End Sub
 
