@@ -75,10 +75,10 @@ Public Class BuchlisteTests
         Using host As New TestHost()
             host.Main.filterboxBuch.Text = "manz"
             Warte(400)
-            Assert.Equal("01,09", String.Join(",", host.Main.dgInv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("InvNr").ToString.Replace("BNR-00", ""))))
+            Assert.Equal("01,09", Shown(host))
             Assert.Equal("Anzahl: 2", host.Main.lblFilter.Text)
             host.Main.cmdReload.PerformClick()
-            Assert.Equal(2, host.Main.dgInv.Rows.Count)
+            Assert.Equal("01,09", Shown(host))
         End Using
     End Sub
 
