@@ -111,6 +111,9 @@ Partial Public Class ucDetails
                 ' panel itself to stay reachable.
                 Controls.Add(cmdSave)
                 Controls.Add(cmdCancel)
+                ' Unter Mono sind die Gruppen höher und würden die Knöpfe verdecken.
+                cmdSave.BringToFront()
+                cmdCancel.BringToFront()
                 ' Cancel sits 8 px from the right edge and Save sits 3 px to its left. Both use
                 ' the height of Cancel for their Y position.
                 cmdCancel.Location = New Point(Width - cmdCancel.Width - 8, Height - cmdCancel.Height - 3)
@@ -146,6 +149,9 @@ Partial Public Class ucDetails
                 If c.Name <> "dtpTatRueckgabe" AndAlso c.Name <> "dtpVerleih" Then
                     AddHandler c.Validating, AddressOf txt_Validating
                     AddHandler c.TextChanged, AddressOf txt_TextChanged
+                    ' Unter Mono melden Auswahl und Datum keine Textänderung.
+                    If TypeOf c Is ComboBox Then AddHandler CType(c, ComboBox).SelectedIndexChanged, AddressOf txt_TextChanged
+                    If TypeOf c Is DateTimePicker Then AddHandler CType(c, DateTimePicker).ValueChanged, AddressOf txt_TextChanged
                 End If
 
             End If

@@ -89,7 +89,7 @@ Partial Public Class ucDetails
   End Sub
 
 
-  Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click, cmdSave1.Click
     ' Invalid input stops the save before any database write.
     If Not Me.ValidateChildren() Then
       Exit Sub
@@ -186,11 +186,11 @@ Partial Public Class ucDetails
 
   End Sub
 
-  Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
     NeuLaden = False
   End Sub
 
-  Private Sub cmbStandort_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmbStandort_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbStandort.SelectedValueChanged
     ' SelectedValue & "" turns Nothing into "", so no location disables room selection.
     cmdRoomSelect.Enabled = (cmbStandort.SelectedValue & "" <> "")
     If m_EnableEvents AndAlso m_Row IsNot Nothing Then
@@ -213,7 +213,7 @@ Partial Public Class ucDetails
   ''' <summary>
   ''' Auswahl von Raum
   ''' </summary>
-  Private Sub cmdRoomSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdRoomSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdRoomSelect.Click
     If cmbStandort.SelectedValue IsNot Nothing Then
       Dim f As New FSelectRoom(m_ds, CStr(cmbStandort.SelectedValue))
       If f.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -230,7 +230,7 @@ Partial Public Class ucDetails
   ''' <summary>
   ''' Entfernt den aktuellen Raum.
   ''' </summary>
-  Private Sub cmdDeleteRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdDeleteRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteRoom.Click
     BeginRowEdit()
     m_Row.Item("RKV_ID") = String.Empty
   End Sub
@@ -238,7 +238,7 @@ Partial Public Class ucDetails
   ''' <summary>
   ''' Setzt den Raum des aktuell selektierten Objektes im GraphDoc
   ''' </summary>
-  Private Sub cmdSetRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdSetRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSetRoom.Click
     Try
       ' With nothing selected this throws before the row is touched, and the row stays unchanged.
       Dim obj As ISHGBase = XMLDoc.CurrentXMLDoc.GraphDoc.SelectedObjects(0)
@@ -303,7 +303,7 @@ Partial Public Class ucDetails
 
 #Region "Bilder"
 
-  Private Sub cmdNewImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdNewImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNewImage.Click
     Try
 
       ' Category 2085 and wid 10 must match the values in GetDocumentIDByInventarnr, or the new
@@ -325,7 +325,7 @@ Partial Public Class ucDetails
     End Try
   End Sub
 
-  Private Sub cmdDeleteImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdDeleteImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteImage.Click
     Try
       Dim docID As Integer = GetDocumentIDByInventarnr(m_ds, CStr(m_Row("invnr")))
       ' A docID of 0 means no picture is stored for this invnr.
@@ -338,7 +338,7 @@ Partial Public Class ucDetails
     End Try
   End Sub
 
-  Private Sub lnkOpenImage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+  Private Sub lnkOpenImage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkOpenImage.LinkClicked
     If imgPreview.Image IsNot Nothing Then
       DocumentHelper.OpenDocument(GetDocumentIDByInventarnr(m_ds, CStr(m_Row("invnr"))), m_ds)
     End If

@@ -318,6 +318,11 @@ Partial Public Class ucDetails
                                         "where id =" & CInt(m_Row("id"))
 
                     m_ds.ExcecuteNonQuery(sql)
+                    ' Die Zeile übernimmt die neue Anzahl, sonst schreibt das nächste Speichern die alte zurück.
+                    m_Row("Anzahl") = 1
+                    m_Row.AcceptChanges()
+                    tbAnzahl.Text = m_Row("Anzahl")
+                    LoadAnzahlFreieBucher()
 
                     MsgBox("Das Buch wurde aufgeteilt", MsgBoxStyle.Information)
                 End If

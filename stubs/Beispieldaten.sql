@@ -3,7 +3,7 @@ CREATE TABLE t_liegenschaft (liegid nvarchar(6) PRIMARY KEY, wirtschaftskoerper 
 CREATE TABLE t_objekt (liegid nvarchar(6), objid nvarchar(3), bez nvarchar(100), PRIMARY KEY (liegid, objid));
 CREATE TABLE qrr_raum (RKV_ID nvarchar(50) PRIMARY KEY, tuersnr nvarchar(20) DEFAULT '', raumbuchnummer nvarchar(20) DEFAULT '', bez nvarchar(100));
 CREATE TABLE T_FMS_Person (pnr nvarchar(20) PRIMARY KEY, IDENT nvarchar(150), NACHNAME nvarchar(100), VORNAME nvarchar(100), DVERNR int, VIRTUELL bit DEFAULT 0);
-CREATE TABLE T_HOST_KOSTENSTELLE (KostenID int PRIMARY KEY, Name nvarchar(100), Beschreibung nvarchar(255), BezLang nvarchar(150));
+CREATE TABLE T_HOST_KOSTENSTELLE (KostenID nvarchar(20) PRIMARY KEY, Name nvarchar(100), Beschreibung nvarchar(255), BezLang nvarchar(150));
 CREATE TABLE T_HOST_USER (ID integer PRIMARY KEY, Name nvarchar(100));
 CREATE TABLE T_HOST_GROUP (ID int PRIMARY KEY, Name nvarchar(100));
 CREATE TABLE T_HOST_USERGROUP (UserID int, GroupID int, PRIMARY KEY (UserID, GroupID));

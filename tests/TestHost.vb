@@ -47,7 +47,7 @@ Public Class TestHost
 
     ''' <summary>Closes every open message box with Answer and keeps its text; hands dialogs to WhenShown.</summary>
     Private Sub m_Timer_Tick(sender As Object, e As EventArgs) Handles m_Timer.Tick
-        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x IsNot Container).ToList
             Dim handler = m_DialogActions.FirstOrDefault(Function(a) a.Key.IsInstanceOfType(f))
             If handler.Value IsNot Nothing Then
                 m_DialogActions.Remove(handler)
@@ -55,7 +55,8 @@ Public Class TestHost
             End If
         Next
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
-            Messages.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)) & " " & f.Text)
+            ' Mono draws the text itself and keeps it in the field msgbox_text.
+            Messages.Add(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f) & " " & f.Text)
             f.DialogResult = Answer
         Next
     End Sub
