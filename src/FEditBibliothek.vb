@@ -6,10 +6,13 @@ Public Class FEditBibliothek
 
     Private m_ds As ISH.XMLStructure.ISHDataSource
     Private m_Bibliotheken As DataTable
-    Friend dgBibliothek As New DataGridView With {.Dock = DockStyle.Fill, .AutoGenerateColumns = False, .AllowUserToAddRows = True,
-                                                  .AllowUserToDeleteRows = True, .RowHeadersWidth = 25}
+    Friend dgBibliothek As New DataGridView With {.Dock = DockStyle.Fill, .AutoGenerateColumns = False, .AllowUserToAddRows = False,
+                                                  .AllowUserToDeleteRows = False, .RowHeadersWidth = 25}
     Private WithEvents cmdSave As New Button With {.Text = "Speichern", .Dock = DockStyle.Right, .Width = 90}
     Private WithEvents cmdClose As New Button With {.Text = "Schließen", .Dock = DockStyle.Right, .Width = 90}
+    ' Anlegen und Löschen über Knöpfe: unter Mono stürzt die Eingabezeile des Grids ab und die Entf-Taste löscht nicht.
+    Private WithEvents cmdNew As New Button With {.Text = "Neu", .Dock = DockStyle.Left, .Width = 90}
+    Private WithEvents cmdDelete As New Button With {.Text = "Löschen", .Dock = DockStyle.Left, .Width = 90}
 
     Public Sub New(ds As ISH.XMLStructure.ISHDataSource)
         m_ds = ds
@@ -19,7 +22,7 @@ Public Class FEditBibliothek
         ISH.BLL.FMCommon.AddTextboxColumnToDG(dgBibliothek, "colLiegID", "Liegenschaft", "LIEGID", 100, 80, DataGridViewAutoSizeColumnsMode.None, False)
         ISH.BLL.FMCommon.AddTextboxColumnToDG(dgBibliothek, "colRechtegruppen", "Rechtegruppen (mit ; getrennt)", "rechtegruppen", 180, 100, DataGridViewAutoSizeColumnsMode.None, False)
         Dim panButtons As New Panel With {.Dock = DockStyle.Bottom, .Height = 30}
-        panButtons.Controls.AddRange({cmdSave, cmdClose})
+        panButtons.Controls.AddRange({cmdSave, cmdClose, cmdDelete, cmdNew})
         Controls.Add(dgBibliothek)
         Controls.Add(panButtons)
         LoadDaten()
@@ -60,6 +63,15 @@ Public Class FEditBibliothek
         Catch ex As Exception
             ISH.LogHandler.ShowError(GetType(FEditBibliothek), "Fehler beim Speichern der Bibliotheken " & vbNewLine & ex.Message, ex)
         End Try
+    End Sub
+
+    Private Sub cmdNew_Click(sender As Object, e As EventArgs) Handles cmdNew.Click
+        m_Bibliotheken.Rows.Add(m_Bibliotheken.NewRow())
+        dgBibliothek.CurrentCell = dgBibliothek.Rows(dgBibliothek.Rows.Count - 1).Cells(0)
+    End Sub
+
+    Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
+        If dgBibliothek.CurrentRow IsNot Nothing Then CType(dgBibliothek.CurrentRow.DataBoundItem, DataRowView).Row.Delete()
     End Sub
 
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click

@@ -409,7 +409,8 @@ Partial Public Class ucDetails
                                 End If
                             ElseIf TypeOf ctrl Is DateTimePicker Then
                                 Dim tmp = CType(ctrl, DateTimePicker)
-                                tmp.Text = dr(c.ColumnName)
+                                ' Mono liest Text nur im kurzen Datumsformat, ein Wert mit Uhrzeit scheitert dort.
+                                tmp.Value = dr(c.ColumnName)
                                 tmp.Checked = True
                             ElseIf TypeOf ctrl Is CheckBox Then
                                 Dim tmp = CType(ctrl, CheckBox)

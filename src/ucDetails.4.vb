@@ -76,8 +76,9 @@ Partial Public Class ucDetails
         Dim FieldName As String = CType(sender, Control).Tag.ToString.ToLower
         If m_BoundControls.ContainsKey(FieldName) AndAlso m_Row IsNot Nothing Then
           BeginRowEdit()
-          ' cmbBibliothek stores its key (SelectedValue) rather than its displayed text.
-          If CType(sender, Control).Name = cmbBibliothek.Name AndAlso TypeOf sender Is ComboBox Then
+          ' Combos bound to a list (Bibliothek, Standort, Kostenstelle) store their key (SelectedValue)
+          ' rather than their displayed text.
+          If TypeOf sender Is ComboBox AndAlso CType(sender, ComboBox).DataSource IsNot Nothing Then
             m_Row.Item(FieldName) = CType(sender, ComboBox).SelectedValue
           Else
             m_Row.Item(FieldName) = CType(sender, Control).Text
@@ -233,6 +234,7 @@ Partial Public Class ucDetails
   Private Sub cmdDeleteRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteRoom.Click
     BeginRowEdit()
     m_Row.Item("RKV_ID") = String.Empty
+    txtRaumId.Text = GetRaumBez("")
   End Sub
 
   ''' <summary>
@@ -294,8 +296,8 @@ Partial Public Class ucDetails
       Dim dtTest As DataTable = FMKostenLayer.GetAlleKostenstellen(m_ds, False)
       Dim fTest As New FAuswahl(m_ds, "Auswahl Kostenstellen", Icon.FromHandle(My.Resources.PlugInIcon.GetHicon), "Auswahl Kostenstellen", dtTest, spalten, "Kostenid")
       fTest.StartPosition = FormStartPosition.CenterParent
-      fTest.ShowDialog()
-      cmbKostenstellen.SelectedValue = fTest.AuswahlString
+      ' Abbrechen lässt die gewählte Kostenstelle stehen.
+      If fTest.ShowDialog() = DialogResult.OK Then cmbKostenstellen.SelectedValue = fTest.AuswahlString
     Catch ex As Exception
       LogHandler.ShowError(GetType(ucDetails), "Fehler bei der Auswahl " & ex.Message, ex)
     End Try

@@ -19,14 +19,15 @@ INSERT INTO qrr_raum VALUES ('100001-001-001-0001','1.01','R101','Lesesaal'),('1
 INSERT INTO T_FMS_Person VALUES ('1001','Huber Anna','Huber','Anna',1,0),('1002','Maier Karl','Maier','Karl',1,0),('1003','Berger Eva','Berger','Eva',1,0),
  ('1004','Gruber Josef','Gruber','Josef',0,0),('1005','Leitner Maria','Leitner','Maria',1,0),('9001','Leihstelle Linz','Leihstelle','Linz',1,1);
 INSERT INTO T_HOST_KOSTENSTELLE VALUES (4711,'Bibliothek','Fachbibliothek Linz','4711 Bibliothek'),(4712,'Schule','Schulzentrum Wels','4712 Schule'),(4800,'Archiv','Bezirksarchive','4800 Archiv');
-INSERT INTO T_HOST_USER VALUES (1,'admin'),(2,'obfrau'),(3,'bibliothekar');
+INSERT INTO T_HOST_USER VALUES (1,'admin'),(2,'obfrau'),(3,'bibliothekar'),(4,'leihstelle');
 INSERT INTO T_HOST_GROUP VALUES (1,'Administratoren'),(10,'Bibliothek Linz'),(11,'Bibliothek Wels'),(12,'Lehrkräfte Wels');
 INSERT INTO T_HOST_USERGROUP VALUES (1,1),(2,11),(3,10);
 INSERT INTO T_HOST_SECPOLICY VALUES (1,'Buechermanagement',NULL,1,1,100),(1,'Buechermanagement_EingabeAusgabe',NULL,1,1,100),
  (2,'Buechermanagement',NULL,1,1,500),(2,'Buechermanagement_EingabeAusgabe',NULL,1,1,500),(2,'Buechermanagement','100001',0,0,500),(2,'Buechermanagement','100001-002',1,1,500),
  (2,'Buechermanagement','100002',0,0,500),(2,'Buechermanagement','200002',0,0,500),
  (3,'Buechermanagement',NULL,1,1,600),(3,'Buechermanagement_EingabeAusgabe',NULL,1,1,600),(3,'Buechermanagement','100001',0,0,600),(3,'Buechermanagement','100002',0,0,600),
- (3,'Buechermanagement','200001',0,0,600);
+ (3,'Buechermanagement','200001',0,0,600),
+ (4,'Buechermanagement',NULL,1,1,100),(4,'Buechermanagement_EingabeAusgabe',NULL,1,1,700);
 INSERT INTO t_doc_ext VALUES (1,2085,10,'BNR-0002','BNR-0002.png',X'89504e470d0a1a0a0000000d494844520000000c000000100802000000ad030950000000264944415478da63a8b01121881880789586061e44a2a25f1f4e60453452443d878f744504110003e6da995a739ce20000000049454e44ae426082','2024-02-01 10:00:00');
 INSERT INTO T_HOST_SETTING VALUES ('RKVView.Documents.UseDocServer','False'),('RKVView.Costumer','TORTERIO'),('RKVView.Web.URL','http://localhost/rkvview-web/');
 INSERT INTO T_BU_BIBLIOTHEK VALUES ('3f2504e0-4f89-11d3-9a0c-0305e82c3301','Fachbibliothek Linz','100001','10;'),('6b1f0c8e-2d47-4c1a-9e35-7a2b4c8d9e01','Schulbibliothek Wels','100002','11;12;');

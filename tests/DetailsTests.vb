@@ -151,4 +151,156 @@ Public Class DetailsTests
         End Using
     End Sub
 
+    Private Shared Function Inventar(host As TestHost, Spalte As String, ID As Integer) As String
+        Dim v = host.ds.GetValue("select " & Spalte & " from T_BU_INVENTAR where ID=" & ID)
+        Return If(TypeOf v Is Date, Format(v, "yyyy-MM-dd"), v.ToString)
+    End Function
+
+    <Fact>
+    Public Sub VerleihenUndRueckgabeImUeberblick()
+        Using host As New TestHost(4)
+            Dim d = Waehle(host, "BNR-0001")
+            Assert.True(d.GrpVerleihen.Visible)
+            Assert.Equal({True, False}, {d.cmdVerleihen.Enabled, d.cmdRueckgabe.Enabled})
+            d.cmdVerleihen.PerformClick()
+            Assert.Contains("Es muss ein Entlehner angegeben werden.", String.Join("|", host.Messages))
+            Assert.Equal("False", Inventar(host, "verliehen", 1))
+            d.txtEntlehner.Text = "Huber Anna"
+            d.dtpVerleih.Value = New Date(2025, 1, 10)
+            d.cmdVerleihen.PerformClick()
+            Assert.Equal({"True", "Huber Anna", "2025-01-10"}, {Inventar(host, "verliehen", 1), Inventar(host, "Entlehner", 1), Inventar(host, "Verleihdatum", 1)})
+            Assert.Equal({False, True}, {d.cmdVerleihen.Enabled, d.cmdRueckgabe.Enabled})
+            d.dtpTatRueckgabe.Value = New Date(2025, 2, 1, 9, 30, 0)
+            d.cmdRueckgabe.PerformClick()
+            Assert.Equal({"False", "", "", "2025-02-01"}, {Inventar(host, "verliehen", 1), Inventar(host, "Entlehner", 1), Inventar(host, "Verleihdatum", 1), Inventar(host, "TatsRueckgabe", 1)})
+            Assert.Equal("Verleihen Huber Anna|Rückgabe Huber Anna", String.Join("|", host.ds.RunQuery("select Aktion || ' ' || Person from T_BU_INVENTAR_AKTION where BuchRefID=1 order by AutoID").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+            d.dtpTatRueckgabe.Value = New Date(2025, 2, 3, 9, 30, 0)
+            d.cmdRueckgabeSave.PerformClick()
+            d.dtpVerleih.Value = New Date(2025, 1, 12)
+            d.cmdVerleihenSave.PerformClick()
+            Assert.Equal({"2025-02-03", "2025-01-12"}, {Inventar(host, "TatsRueckgabe", 1), Inventar(host, "Verleihdatum", 1)})
+            d = Waehle(host, "BNR-0003")
+            Assert.Equal({False, True}, {d.cmdVerleihen.Enabled, d.cmdRueckgabe.Enabled})
+            ' the returned book shows again, its dates with a time of day included
+            d = Waehle(host, "BNR-0001")
+            Assert.Equal({"2025-02-03", "BNR-0001"}, {Format(d.dtpTatRueckgabe.Value, "yyyy-MM-dd"), d.NewRow("InvNr")})
+            Assert.DoesNotContain("Fehler", String.Join("|", host.Messages))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StandortUndRaum()
+        Using host As New TestHost()
+            Dim d = Waehle(host, "BNR-0001")
+            Assert.Equal("1.01", d.txtRaumId.Text)
+            host.WhenShown(Of ISH.BLL.FSelectRoom)(Sub(f)
+                                               Dim g = f.Controls.OfType(Of DataGridView).First
+                                               g.ClearSelection()
+                                               g.Rows(1).Selected = True
+                                               f.DialogResult = DialogResult.OK
+                                           End Sub)
+            d.cmdRoomSelect.PerformClick()
+            d.cmdSave.PerformClick()
+            Assert.Equal({"R102", "100001-001-001-0002"}, {d.txtRaumId.Text, Inventar(host, "RKV_ID", 1)})
+            ' a room that does not fit the new location is dropped
+            d.cmbStandort.SelectedValue = "100002-001"
+            Assert.Contains("Der zugewiesene Raum passt nicht zum Standort!", String.Join("|", host.Messages))
+            d.cmdSave.PerformClick()
+            Assert.Equal({"keine zugehörigen Rauminformationen gefunden!", "100002-001", ""}, {d.txtRaumId.Text, Inventar(host, "Standort", 1), Inventar(host, "RKV_ID", 1)})
+            d = Waehle(host, "BNR-0002")
+            Assert.Equal("100001-002-000-0001", d.txtRaumId.Text)
+            d.cmdDeleteRoom.PerformClick()
+            d.cmdSave.PerformClick()
+            Assert.Equal({"keine zugehörigen Rauminformationen gefunden!", ""}, {d.txtRaumId.Text, Inventar(host, "RKV_ID", 2)})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub KostenstelleAusDerAuswahl()
+        Using host As New TestHost()
+            Dim d = Waehle(host, "BNR-0001")
+            d.tabMain.SelectedTab = d.tbVerrechnungsdaten
+            host.WhenShown(Of ISH.BLL.FAuswahl)(Sub(f) f.DialogResult = DialogResult.Cancel)
+            d.cmdSearchKostenstelle.PerformClick()
+            Assert.Equal("4711 Bibliothek", d.cmbKostenstellen.Text)
+            host.WhenShown(Of ISH.BLL.FAuswahl)(Sub(f)
+                                            Dim g = f.Controls.OfType(Of DataGridView).First
+                                            g.ClearSelection()
+                                            g.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("KostenID").ToString = "4800").Selected = True
+                                            f.DialogResult = DialogResult.OK
+                                        End Sub)
+            d.cmdSearchKostenstelle.PerformClick()
+            Assert.Equal("4800 Archiv", d.cmbKostenstellen.Text)
+            d.tabMain.SelectedTab = d.tpOverview
+            d.cmdSave.PerformClick()
+            Assert.Equal("4800", Inventar(host, "KostenID", 1))
+        End Using
+    End Sub
+
+    ''' <summary>From level 500 up libraries and locations are filtered by rights and groups, and an existing book's library is locked.</summary>
+    <Fact>
+    Public Sub BibliothekUndStandortNachStufe()
+        For Each fall In {New With {.User = 1, .Bib = "keine Bibliothek|Fachbibliothek Linz|Schulbibliothek Wels", .Orte = 6, .Frei = True},
+                          New With {.User = 2, .Bib = "keine Bibliothek|Schulbibliothek Wels", .Orte = 3, .Frei = False}}
+            Using host As New TestHost(fall.User)
+                Dim d = Waehle(host, "BNR-0003")
+                Assert.Equal(fall.Bib, String.Join("|", CType(d.cmbBibliothek.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("NAME"))))
+                Assert.Equal(fall.Orte, d.cmbStandort.Items.Count)
+                Assert.Equal(fall.Frei, d.cmbBibliothek.Enabled)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub BibliothekenBearbeiten()
+        Using host As New TestHost()
+            host.WhenShown(Of FEditBibliothek)(Sub(f)
+                                                   Dim knopf = Function(text As String) f.Controls.OfType(Of Panel).First.Controls.OfType(Of Button).First(Function(b) b.Text = text)
+                                                   Dim g = f.dgBibliothek
+                                                   g.Rows(0).Cells(0).Value = "Fachbibliothek Linz Nord"
+                                                   g.CurrentCell = g.Rows(1).Cells(0)
+                                                   knopf("Löschen").PerformClick()
+                                                   knopf("Neu").PerformClick()
+                                                   g.CurrentRow.Cells(0).Value = "Handbibliothek Steyr"
+                                                   g.CurrentRow.Cells(1).Value = "200001"
+                                                   knopf("Speichern").PerformClick()
+                                                   f.Close()
+                                               End Sub)
+            host.Main.cmdEditBibliothek.PerformClick()
+            Assert.Equal("Fachbibliothek Linz Nord|Handbibliothek Steyr", String.Join("|", host.ds.RunQuery("select NAME from T_BU_BIBLIOTHEK order by NAME").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+            Dim namen = ""
+            host.WhenShown(Of Form)(Sub(f)
+                                        Dim u = f.Controls.OfType(Of ucDetails).First
+                                        namen = String.Join("|", CType(u.cmbBibliothek.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("NAME")))
+                                        u.CancelButton.PerformClick()
+                                    End Sub)
+            host.Main.mnuNew.PerformClick()
+            Assert.Equal("Fachbibliothek Linz Nord|Handbibliothek Steyr", namen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OnlineLinkStartetDenVerweis()
+        Using host As New TestHost()
+            Dim d = Waehle(host, "BNR-0002")
+            d.tabMain.SelectedTab = d.tpDetails2
+            Dim klick = Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.PictureBox1, {EventArgs.Empty})
+            klick()
+            Assert.Empty(host.Messages)
+            ' a local program stands in for the desktop's handler of the address
+            Dim skript = IO.Path.GetTempFileName, marke = skript & ".gestartet"
+            IO.File.WriteAllText(skript, "#!/bin/sh" & vbLf & "touch " & marke & vbLf)
+            Diagnostics.Process.Start("chmod", "+x " & skript).WaitForExit()
+            d.tbOnlineAusgabe.Text = skript
+            klick()
+            For i = 1 To 40
+                If IO.File.Exists(marke) Then Exit For
+                Threading.Thread.Sleep(50)
+            Next
+            Assert.True(IO.File.Exists(marke))
+            IO.File.Delete(skript)
+            IO.File.Delete(marke)
+        End Using
+    End Sub
+
 End Class
