@@ -76,8 +76,9 @@ Partial Public Class ucDetails
         Dim FieldName As String = CType(sender, Control).Tag.ToString.ToLower
         If m_BoundControls.ContainsKey(FieldName) AndAlso m_Row IsNot Nothing Then
           BeginRowEdit()
-          ' cmbBibliothek stores its key (SelectedValue) rather than its displayed text.
-          If CType(sender, Control).Name = cmbBibliothek.Name AndAlso TypeOf sender Is ComboBox Then
+          ' Combos bound to a list (Bibliothek, Standort, Kostenstelle) store their key (SelectedValue)
+          ' rather than their displayed text.
+          If TypeOf sender Is ComboBox AndAlso CType(sender, ComboBox).DataSource IsNot Nothing Then
             m_Row.Item(FieldName) = CType(sender, ComboBox).SelectedValue
           Else
             m_Row.Item(FieldName) = CType(sender, Control).Text
@@ -89,7 +90,7 @@ Partial Public Class ucDetails
   End Sub
 
 
-  Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click, cmdSave1.Click
     ' Invalid input stops the save before any database write.
     If Not Me.ValidateChildren() Then
       Exit Sub
@@ -186,11 +187,11 @@ Partial Public Class ucDetails
 
   End Sub
 
-  Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
     NeuLaden = False
   End Sub
 
-  Private Sub cmbStandort_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmbStandort_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbStandort.SelectedValueChanged
     ' SelectedValue & "" turns Nothing into "", so no location disables room selection.
     cmdRoomSelect.Enabled = (cmbStandort.SelectedValue & "" <> "")
     If m_EnableEvents AndAlso m_Row IsNot Nothing Then
@@ -213,7 +214,7 @@ Partial Public Class ucDetails
   ''' <summary>
   ''' Auswahl von Raum
   ''' </summary>
-  Private Sub cmdRoomSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdRoomSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdRoomSelect.Click
     If cmbStandort.SelectedValue IsNot Nothing Then
       Dim f As New FSelectRoom(m_ds, CStr(cmbStandort.SelectedValue))
       If f.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -230,15 +231,16 @@ Partial Public Class ucDetails
   ''' <summary>
   ''' Entfernt den aktuellen Raum.
   ''' </summary>
-  Private Sub cmdDeleteRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdDeleteRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteRoom.Click
     BeginRowEdit()
     m_Row.Item("RKV_ID") = String.Empty
+    txtRaumId.Text = GetRaumBez("")
   End Sub
 
   ''' <summary>
   ''' Setzt den Raum des aktuell selektierten Objektes im GraphDoc
   ''' </summary>
-  Private Sub cmdSetRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdSetRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSetRoom.Click
     Try
       ' With nothing selected this throws before the row is touched, and the row stays unchanged.
       Dim obj As ISHGBase = XMLDoc.CurrentXMLDoc.GraphDoc.SelectedObjects(0)
@@ -294,8 +296,8 @@ Partial Public Class ucDetails
       Dim dtTest As DataTable = FMKostenLayer.GetAlleKostenstellen(m_ds, False)
       Dim fTest As New FAuswahl(m_ds, "Auswahl Kostenstellen", Icon.FromHandle(My.Resources.PlugInIcon.GetHicon), "Auswahl Kostenstellen", dtTest, spalten, "Kostenid")
       fTest.StartPosition = FormStartPosition.CenterParent
-      fTest.ShowDialog()
-      cmbKostenstellen.SelectedValue = fTest.AuswahlString
+      ' Abbrechen lässt die gewählte Kostenstelle stehen.
+      If fTest.ShowDialog() = DialogResult.OK Then cmbKostenstellen.SelectedValue = fTest.AuswahlString
     Catch ex As Exception
       LogHandler.ShowError(GetType(ucDetails), "Fehler bei der Auswahl " & ex.Message, ex)
     End Try
@@ -303,7 +305,7 @@ Partial Public Class ucDetails
 
 #Region "Bilder"
 
-  Private Sub cmdNewImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdNewImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNewImage.Click
     Try
 
       ' Category 2085 and wid 10 must match the values in GetDocumentIDByInventarnr, or the new
@@ -325,7 +327,7 @@ Partial Public Class ucDetails
     End Try
   End Sub
 
-  Private Sub cmdDeleteImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdDeleteImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteImage.Click
     Try
       Dim docID As Integer = GetDocumentIDByInventarnr(m_ds, CStr(m_Row("invnr")))
       ' A docID of 0 means no picture is stored for this invnr.
@@ -338,7 +340,7 @@ Partial Public Class ucDetails
     End Try
   End Sub
 
-  Private Sub lnkOpenImage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+  Private Sub lnkOpenImage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkOpenImage.LinkClicked
     If imgPreview.Image IsNot Nothing Then
       DocumentHelper.OpenDocument(GetDocumentIDByInventarnr(m_ds, CStr(m_Row("invnr"))), m_ds)
     End If
