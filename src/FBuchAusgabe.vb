@@ -45,7 +45,7 @@ Public Class FBuchAusgabe
 
             Dim tab As New DataTable
             tab.Columns.Add("Anzeige")
-            tab.Columns.Add("Wert")
+            tab.Columns.Add("Wert", GetType(Integer))
             ' Anzeige holds the enum value, shown by its member name. Wert holds the integer that
             ' the SelectedValue comparisons in cmdSave_Click rely on.
             For Each enumerr In [Enum].GetValues(GetType(EnumVergabetyp))

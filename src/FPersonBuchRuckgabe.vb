@@ -25,7 +25,9 @@ Public Class FPersonBuchRuckgabe
             cmbPersauswahl.DataSource = dtPersonen
             lbAngenommenVon.Text = LROOESecure.LROOESecurityProvider.CurrentUser.Name
             ' Hooked up only after the data source is bound, so filling the list does not reload
-            ' the book tree before the preselection below.
+            ' the book tree before the preselection below. No entry is selected until then, so
+            ' preselecting the first entry also loads the tree.
+            cmbPersauswahl.SelectedIndex = -1
             AddHandler cmbPersauswahl.SelectedIndexChanged, AddressOf cmbPersauswahl_SelectedIndexChanged
             If Not m_closeWindow Then
                 ' An empty PNR leaves the list without a preselection. "-1" selects by display
@@ -49,7 +51,7 @@ Public Class FPersonBuchRuckgabe
     Private Sub LoadTRV()
         Try
             Dim SQL As String = ""
-            SQL += "select ausg.*,inv.Titel" & vbNewLine
+            SQL += "select ausg.*,inv.Titel,isnull(ausg.VergebenAnPNR,'ja') as isFreierText" & vbNewLine
             SQL += "from t_bu_ausgabe ausg" & vbNewLine
             SQL += "left join T_BU_INVENTAR inv on inv.id=ausg.BuchID" & vbNewLine
             ' A value of "-1" marks a borrower recorded as free text without a PNR, so the loans
