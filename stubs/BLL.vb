@@ -40,6 +40,8 @@ Namespace ISH.BLL
             Dim col As New DataGridViewImageColumn With {.Name = Name, .Image = Image, .Width = Width}
             col.DefaultCellStyle.NullValue = Image
             dg.Columns.Add(col)
+            ' Mono paints an unbound image cell as an error image: the column's image is shown instead.
+            AddHandler dg.CellFormatting, Sub(s, e) If e.ColumnIndex = col.Index AndAlso e.Value Is Nothing Then e.Value = Image
         End Sub
 
         ''' <summary>Selects and shows the first grid row whose bound Column holds Value.</summary>
