@@ -402,7 +402,7 @@ Partial Public Class ucDetails
                                     ' If the value is not in the list, SelectedValue stays Nothing
                                     ' and the raw value is shown as text instead.
                                     If tmp.SelectedValue Is Nothing Then
-                                        tmp.Text = IIf(IsDBNull(dr(c.ColumnName)), "", dr(c.ColumnName))
+                                        tmp.Text = dr(c.ColumnName).ToString
                                     End If
                                 Else
                                     tmp.Text = IIf(IsDBNull(dr(c.ColumnName)), "", dr(c.ColumnName))

@@ -63,6 +63,10 @@ Public Class TestHost
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_Timer.Stop()
+        ' Windows a test left open (reports, dialogs) would catch the next test's WhenShown.
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x IsNot Container).ToList
+            f.Close()
+        Next
         Container.Close()
         Container.Dispose()
         ds.Connection.Close()
