@@ -170,6 +170,7 @@ Partial Public Class BUMain
     End Function
 
     Public Overrides Function ShutDownPlugIn() As Boolean
+        CloseAllReportWindows()
         Return True
     End Function
 

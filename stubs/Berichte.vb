@@ -71,7 +71,7 @@ Namespace ISH.BLL.LROOE
             End If
             Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 32}
             bar.Controls.Add(cmbReport)
-            bar.Controls.Add(NewButton("Anzeigen", Sub() RunReport()))
+            bar.Controls.Add(NewButton("Anzeigen", Sub() If SelectedReport <> "" Then RunReport()))
             bar.Controls.Add(NewButton("Anordnen", Sub() RaiseEvent ArrangeReportWindows(Me, EventArgs.Empty)))
             bar.Controls.Add(NewButton("Minimieren", Sub() RaiseEvent MinimizeReportWindows(Me, EventArgs.Empty)))
             bar.Controls.Add(NewButton("Wiederherstellen", Sub() RaiseEvent RestoreReportWindows(Me, EventArgs.Empty)))
@@ -118,7 +118,19 @@ Namespace ISH.BLL.LROOE
             End Using
             Dim e As New UpdateReportDataSetEventArgs(SelectedReport, data)
             RaiseEvent UpdateReportDataSetEvent(Me, e)
-            Grid.DataSource = If(e.UpdatedData, data)
+            Dim shown = If(e.UpdatedData, data)
+            Grid.DataSource = Nothing
+            Grid.Columns.Clear()
+            Grid.DataSource = shown
+            ' Mono's grid leaves Byte() columns out: the images (the QR codes) get an image column.
+            For Each c As DataColumn In shown.Columns
+                If c.DataType Is GetType(Byte()) AndAlso Not Grid.Columns.Contains(c.ColumnName) Then
+                    Grid.Columns.Add(New DataGridViewImageColumn With {.Name = c.ColumnName, .HeaderText = c.ColumnName, .DataPropertyName = c.ColumnName, .Width = 200, .ImageLayout = DataGridViewImageCellLayout.Zoom})
+                    For Each r As DataGridViewRow In Grid.Rows
+                        r.Height = 200
+                    Next
+                End If
+            Next
             lblParameter.Text = String.Join("  ", ReportParameters.Select(Function(p) p.Name & ": " & String.Join(", ", p.Values)))
         End Sub
     End Class
