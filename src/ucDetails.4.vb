@@ -238,7 +238,7 @@ Partial Public Class ucDetails
   ''' <summary>
   ''' Setzt den Raum des aktuell selektierten Objektes im GraphDoc
   ''' </summary>
-  Private Sub cmdSetRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdSetRoom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSetRoom.Click
     Try
       ' With nothing selected this throws before the row is touched, and the row stays unchanged.
       Dim obj As ISHGBase = XMLDoc.CurrentXMLDoc.GraphDoc.SelectedObjects(0)
@@ -303,7 +303,7 @@ Partial Public Class ucDetails
 
 #Region "Bilder"
 
-  Private Sub cmdNewImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdNewImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNewImage.Click
     Try
 
       ' Category 2085 and wid 10 must match the values in GetDocumentIDByInventarnr, or the new
@@ -325,7 +325,7 @@ Partial Public Class ucDetails
     End Try
   End Sub
 
-  Private Sub cmdDeleteImage_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+  Private Sub cmdDeleteImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteImage.Click
     Try
       Dim docID As Integer = GetDocumentIDByInventarnr(m_ds, CStr(m_Row("invnr")))
       ' A docID of 0 means no picture is stored for this invnr.
@@ -338,7 +338,7 @@ Partial Public Class ucDetails
     End Try
   End Sub
 
-  Private Sub lnkOpenImage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+  Private Sub lnkOpenImage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkOpenImage.LinkClicked
     If imgPreview.Image IsNot Nothing Then
       DocumentHelper.OpenDocument(GetDocumentIDByInventarnr(m_ds, CStr(m_Row("invnr"))), m_ds)
     End If

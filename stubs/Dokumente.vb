@@ -38,6 +38,8 @@ Namespace ISH.BLL.LROOE
             Grid.Columns.Add(colEntfernen)
             Controls.Add(Grid)
             Controls.Add(lnkAdd)
+            CancelButton = New Button With {.Text = "Schließen", .DialogResult = DialogResult.Cancel, .Dock = DockStyle.Bottom}
+            Controls.Add(CType(CancelButton, Button))
             AddHandler lnkAdd.LinkClicked, Sub()
                                                Using dlg As New OpenFileDialog
                                                    If dlg.ShowDialog(Me) = DialogResult.OK Then AddFile(dlg.FileName)
@@ -105,7 +107,12 @@ Namespace ISH.BLL.Documents
             Dim row = ds.GetFirstRow("select FileName, Data from t_doc_ext where DocID=" & DocID)
             Dim file = Path.Combine(Path.GetTempPath, DocID & "_" & row("FileName").ToString)
             IO.File.WriteAllBytes(file, CType(row("Data"), Byte()))
-            Process.Start(file)
+            Try
+                ' Mono does not hand a file that is not executable to the desktop: xdg-open does.
+                If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & file & """") Else Process.Start(file)
+            Catch ex As Exception
+                ISH.LogHandler.ShowError(GetType(DocumentHelper), "Kein Programm zum Öffnen von " & file & " gefunden.", ex)
+            End Try
         End Sub
 
         Public Shared Sub RemoveDocument(ds As ISHDataSource, DocID As Integer, Manager As ISH.PlugInLib.PlugInManager)

@@ -26,7 +26,16 @@ Namespace ISH.Host
             Dim container = Start(Path.Combine(HostFolder, Setting("Datenbank", "Beispiel.db")), CInt(Setting("Benutzer", "1")),
                                   Path.Combine(HostFolder, Setting("PlugIn", "GarlaRen.dll")))
             Dim plan As New Form With {.Text = "Plan", .Size = New Size(700, 500), .StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0)}
-            plan.Controls.Add(New PlanView(XMLDoc.CurrentXMLDoc.GraphDoc) With {.Dock = DockStyle.Fill})
+            Dim view As New PlanView(XMLDoc.CurrentXMLDoc.GraphDoc) With {.Dock = DockStyle.Fill}
+            Dim menu As New MenuStrip With {.Dock = DockStyle.Top}
+            ' "Plan neu laden": hands the plug-in the document and the active project again.
+            menu.Items.Add("Plan neu laden", Nothing, Sub()
+                                                          container.Controls.OfType(Of AbstractPlugInUC).First.XMLDocChanged(XMLDoc.CurrentXMLDoc)
+                                                          XMLProject.ActiveProject = XMLProject.ActiveProject
+                                                          view.Invalidate()
+                                                      End Sub)
+            plan.Controls.Add(view)
+            plan.Controls.Add(menu)
             plan.Show()
             Application.Run(container)
         End Sub
