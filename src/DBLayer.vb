@@ -369,7 +369,7 @@ Public Class DBLayer
             SQL += " from T_BU_AUSGABE ausg" & vbCrLf
             SQL += "left join T_FMS_Person pers on pers.pnr = replace(ausg.VergebenAnPNR,';','')" & vbCrLf
             SQL += "union all" & vbCrLf
-            SQL += "select isnull(his.AnPNR,-1),his.AnFreierText,isnull(pers.IDENT,his.AnFreierText) as AusgegebenAn,convert(date,AusgabeWann,103) as AusgegebenWannFormated" & vbCrLf
+            SQL += "select isnull(his.AnPNR,-1),his.AnFreierText,isnull(his.anpnr,his.AnFreierText) as AusgegebenAn,convert(date,AusgabeWann,103) as AusgegebenWannFormated" & vbCrLf
             SQL += ",art" & vbCrLf
             SQL += "from T_BU_AUSGABE_HISTORIE his" & vbCrLf
             SQL += "left join t_fms_person pers on pers.pnr = replace(his.AnPNR,';','')" & vbCrLf
