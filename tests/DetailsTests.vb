@@ -247,6 +247,9 @@ Public Class DetailsTests
                 Assert.Equal(fall.Bib, String.Join("|", CType(d.cmbBibliothek.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("NAME"))))
                 Assert.Equal(fall.Orte, d.cmbStandort.Items.Count)
                 Assert.Equal(fall.Frei, d.cmbBibliothek.Enabled)
+                ' BNR-0002 belongs to the Linz library, which is not in user 2's list: its key shows as text.
+                Assert.Equal("Handbuch Bibliotheksverwaltung", Waehle(host, "BNR-0002").txtTitel.Text)
+                Assert.DoesNotContain(host.Messages, Function(m) m.Contains("RowSelection"))
             End Using
         Next
     End Sub
