@@ -5,10 +5,7 @@ Public Class AusgabeTests
 
     ''' <summary>Shows the book's details on the tab "Ausgabe / Rückgabe", as the user opens them.</summary>
     Private Shared Function Reiter(host As TestHost, BuchID As Integer) As ucDetails
-        host.Main.dgInv.ClearSelection()
-        host.Main.dgInv.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("ID") = BuchID).Selected = True
-        host.Main.panKUInv.Panel2Collapsed = False
-        Dim d = host.Main.panKUInv.Panel2.Controls.OfType(Of ucDetails).First
+        Dim d = host.Details("BNR-" & Format(BuchID, "0000"))
         d.tabMain.SelectedTab = d.tabAusRueck
         Return d
     End Function

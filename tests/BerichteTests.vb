@@ -11,16 +11,6 @@ Public Class BerichteTests
         Return CType(f.Grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r(Name).ToString).ToArray
     End Function
 
-    Private Shared Function Details(host As TestHost) As ucDetails
-        Return CType(GetType(BUMain).GetField("m_Details", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(host.Main), ucDetails)
-    End Function
-
-    Private Shared Sub BuchWaehlen(host As TestHost, InvNr As String)
-        Dim row = host.Main.dgInv.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("InvNr") = InvNr)
-        host.Main.dgInv.CurrentCell = row.Cells(1)
-        host.Main.panKUInv.Panel2Collapsed = False
-        Application.DoEvents()
-    End Sub
 
     ''' <summary>Ticks the books and clicks the header's "Berichte..." button.</summary>
     Private Shared Function BerichteOeffnen(host As TestHost, ParamArray InvNr As String()) As FReports
@@ -63,15 +53,15 @@ Public Class BerichteTests
     <Fact>
     Public Sub AusgabeDrucktAusgabebestaetigung()
         Using host As New TestHost()
-            BuchWaehlen(host, "BNR-0008")
+            Dim d = host.Details("BNR-0008")
             host.WhenShown(Of FBuchAusgabe)(Sub(f)
                                                 f.tbAusgabePers.Tag = "1003;"
                                                 f.tbAusgabePers.Text = "Berger Eva"
                                                 f.ckReport.Checked = True
                                                 f.cmdSave.PerformClick()
                                             End Sub)
-            Details(host).tabMain.SelectedTab = Details(host).tabAusRueck
-            Details(host).cmdBuchAusgabe.PerformClick()
+            d.tabMain.SelectedTab = d.tabAusRueck
+            d.cmdBuchAusgabe.PerformClick()
             Using f = Bericht()
                 Assert.Equal("Ausgabe", f.SelectedReport)
                 Assert.Equal({"BNR-0008"}, Spalte(f, "InvNr"))
@@ -84,8 +74,7 @@ Public Class BerichteTests
     <Fact>
     Public Sub BuchhistorieZeigtDieHistorieDesBuches()
         Using host As New TestHost()
-            BuchWaehlen(host, "BNR-0002")
-            Details(host).cmdReportBuch.PerformClick()
+            host.Details("BNR-0002").cmdReportBuch.PerformClick()
             Using f = Bericht()
                 Assert.Equal({"Verleihung", "Verleihung", "Ankauf"}, Spalte(f, "Art"))
             End Using

@@ -1,18 +1,9 @@
 Public Class DetailsTests
 
-    ''' <summary>Opens the details pane, selects the book with InvNr in the list and returns the details.</summary>
-    Private Shared Function Waehle(host As TestHost, InvNr As String) As ucDetails
-        host.Main.panKUInv.Panel2Collapsed = False
-        host.Main.dgInv.ClearSelection()
-        host.Main.dgInv.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("InvNr").ToString = InvNr).Selected = True
-        Application.DoEvents()
-        Return host.Main.panKUInv.Panel2.Controls.OfType(Of ucDetails).First
-    End Function
-
     <Fact>
     Public Sub SpeichernSchreibtAlleFelder()
         Using host As New TestHost()
-            Dim d = Waehle(host, "BNR-0001")
+            Dim d = host.Details("BNR-0001")
             d.tabMain.SelectedTab = d.tpDetails2
             Application.DoEvents()
             d.txtTitel.Text = "AVG Neu"
@@ -28,7 +19,7 @@ Public Class DetailsTests
             Assert.Equal({"AVG Neu", "Broschüre", "Verwaltung", "neu", "Verlag Österreich", "6b1f0c8e-2d47-4c1a-9e35-7a2b4c8d9e01", "4800", "2025-03-04"},
                          {r("Titel"), r("Typ"), r("Kategorie"), r("Status"), r("Verlag"), r("BIBL_ID").ToString, r("KostenID").ToString, Format(r("Ankaufsdatum"), "yyyy-MM-dd")})
             host.Main.cmdReload.PerformClick()
-            d = Waehle(host, "BNR-0001")
+            d = host.Details("BNR-0001")
             Assert.Equal({"AVG Neu", "Broschüre", "4800 Archiv", "Schulbibliothek Wels"}, {d.txtTitel.Text, d.cmbTyp.Text, d.cmbKostenstellen.Text, d.cmbBibliothek.Text})
         End Using
     End Sub
@@ -36,7 +27,7 @@ Public Class DetailsTests
     <Fact>
     Public Sub SpeichernLehntKeineZahlAb()
         Using host As New TestHost()
-            Dim d = Waehle(host, "BNR-0001")
+            Dim d = host.Details("BNR-0001")
             d.txtBuchNr.Text = "eins"
             d.txtTitel.Text = "Anders"
             d.cmdSave.PerformClick()
@@ -88,7 +79,7 @@ Public Class DetailsTests
     <Fact>
     Public Sub LoeschenUndGeloeschteAnzeigen()
         Using host As New TestHost()
-            Waehle(host, "BNR-0004")
+            host.Details("BNR-0004")
             host.Main.mnuDelete.PerformClick()
             Assert.True(CBool(host.ds.GetValue("select del from T_BU_INVENTAR where ID=4")))
             Dim invNrs = Function() host.Main.dgInv.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("InvNr").ToString).ToList
@@ -102,7 +93,7 @@ Public Class DetailsTests
     Public Sub KopierenLegtKopienMitNeuenNummernAn()
         Using host As New TestHost()
             Dim titel = ""
-            Waehle(host, "BNR-0005")
+            host.Details("BNR-0005")
             host.WhenShown(Of FCopyBook)(Sub(f)
                                              titel = String.Join("|", f.Controls.OfType(Of Label).Select(Function(l) l.Text))
                                              f.Controls.OfType(Of NumericUpDown).First.Value = 2
@@ -118,11 +109,11 @@ Public Class DetailsTests
     <Fact>
     Public Sub AufteilenMachtAusAnzahlNEinzelneBuecher()
         Using host As New TestHost()
-            Dim d = Waehle(host, "BNR-0005")
+            Dim d = host.Details("BNR-0005")
             d.tabMain.SelectedTab = d.tbVerrechnungsdaten
             d.CmdBuchAufteilung.PerformClick()
             Assert.Contains("Anzahl zu gering", String.Join("|", host.Messages))
-            d = Waehle(host, "BNR-0002")
+            d = host.Details("BNR-0002")
             d.tabMain.SelectedTab = d.tbVerrechnungsdaten
             d.CmdBuchAufteilung.PerformClick()
             ' a later save of the book keeps the new count
@@ -137,7 +128,7 @@ Public Class DetailsTests
     <Fact>
     Public Sub BuchAnkaufErhoehtAnzahlUndBelegexemplare()
         Using host As New TestHost()
-            Dim d = Waehle(host, "BNR-0002")
+            Dim d = host.Details("BNR-0002")
             d.tabMain.SelectedTab = d.tbVerrechnungsdaten
             host.WhenShown(Of FBuchAdd)(Sub(f)
                                             f.tbUpDown.Value = 2
@@ -159,7 +150,7 @@ Public Class DetailsTests
     <Fact>
     Public Sub VerleihenUndRueckgabeImUeberblick()
         Using host As New TestHost(4)
-            Dim d = Waehle(host, "BNR-0001")
+            Dim d = host.Details("BNR-0001")
             Assert.True(d.GrpVerleihen.Visible)
             Assert.Equal({True, False}, {d.cmdVerleihen.Enabled, d.cmdRueckgabe.Enabled})
             d.cmdVerleihen.PerformClick()
@@ -179,10 +170,10 @@ Public Class DetailsTests
             d.dtpVerleih.Value = New Date(2025, 1, 12)
             d.cmdVerleihenSave.PerformClick()
             Assert.Equal({"2025-02-03", "2025-01-12"}, {Inventar(host, "TatsRueckgabe", 1), Inventar(host, "Verleihdatum", 1)})
-            d = Waehle(host, "BNR-0003")
+            d = host.Details("BNR-0003")
             Assert.Equal({False, True}, {d.cmdVerleihen.Enabled, d.cmdRueckgabe.Enabled})
             ' the returned book shows again, its dates with a time of day included
-            d = Waehle(host, "BNR-0001")
+            d = host.Details("BNR-0001")
             Assert.Equal({"2025-02-03", "BNR-0001"}, {Format(d.dtpTatRueckgabe.Value, "yyyy-MM-dd"), d.NewRow("InvNr")})
             Assert.DoesNotContain("Fehler", String.Join("|", host.Messages))
         End Using
@@ -191,7 +182,7 @@ Public Class DetailsTests
     <Fact>
     Public Sub StandortUndRaum()
         Using host As New TestHost()
-            Dim d = Waehle(host, "BNR-0001")
+            Dim d = host.Details("BNR-0001")
             Assert.Equal("1.01", d.txtRaumId.Text)
             host.WhenShown(Of ISH.BLL.FSelectRoom)(Sub(f)
                                                Dim g = f.Controls.OfType(Of DataGridView).First
@@ -207,7 +198,7 @@ Public Class DetailsTests
             Assert.Contains("Der zugewiesene Raum passt nicht zum Standort!", String.Join("|", host.Messages))
             d.cmdSave.PerformClick()
             Assert.Equal({"keine zugehörigen Rauminformationen gefunden!", "100002-001", ""}, {d.txtRaumId.Text, Inventar(host, "Standort", 1), Inventar(host, "RKV_ID", 1)})
-            d = Waehle(host, "BNR-0002")
+            d = host.Details("BNR-0002")
             Assert.Equal("100001-002-000-0001", d.txtRaumId.Text)
             d.cmdDeleteRoom.PerformClick()
             d.cmdSave.PerformClick()
@@ -218,7 +209,7 @@ Public Class DetailsTests
     <Fact>
     Public Sub KostenstelleAusDerAuswahl()
         Using host As New TestHost()
-            Dim d = Waehle(host, "BNR-0001")
+            Dim d = host.Details("BNR-0001")
             d.tabMain.SelectedTab = d.tbVerrechnungsdaten
             host.WhenShown(Of ISH.BLL.FAuswahl)(Sub(f) f.DialogResult = DialogResult.Cancel)
             d.cmdSearchKostenstelle.PerformClick()
@@ -243,12 +234,12 @@ Public Class DetailsTests
         For Each fall In {New With {.User = 1, .Bib = "keine Bibliothek|Fachbibliothek Linz|Schulbibliothek Wels", .Orte = 6, .Frei = True},
                           New With {.User = 2, .Bib = "keine Bibliothek|Schulbibliothek Wels", .Orte = 3, .Frei = False}}
             Using host As New TestHost(fall.User)
-                Dim d = Waehle(host, "BNR-0003")
+                Dim d = host.Details("BNR-0003")
                 Assert.Equal(fall.Bib, String.Join("|", CType(d.cmbBibliothek.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("NAME"))))
                 Assert.Equal(fall.Orte, d.cmbStandort.Items.Count)
                 Assert.Equal(fall.Frei, d.cmbBibliothek.Enabled)
                 ' BNR-0002 belongs to the Linz library, which is not in user 2's list: its key shows as text.
-                Assert.Equal("Handbuch Bibliotheksverwaltung", Waehle(host, "BNR-0002").txtTitel.Text)
+                Assert.Equal("Handbuch Bibliotheksverwaltung", host.Details("BNR-0002").txtTitel.Text)
                 Assert.DoesNotContain(host.Messages, Function(m) m.Contains("RowSelection"))
             End Using
         Next
@@ -285,7 +276,7 @@ Public Class DetailsTests
     <Fact>
     Public Sub OnlineLinkStartetDenVerweis()
         Using host As New TestHost()
-            Dim d = Waehle(host, "BNR-0002")
+            Dim d = host.Details("BNR-0002")
             d.tabMain.SelectedTab = d.tpDetails2
             Dim klick = Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.PictureBox1, {EventArgs.Empty})
             klick()

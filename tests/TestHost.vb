@@ -38,6 +38,15 @@ Public Class TestHost
         End Get
     End Property
 
+    ''' <summary>Opens the details pane, selects the book with InvNr in the list and returns the details.</summary>
+    Public Function Details(InvNr As String) As ucDetails
+        Main.panKUInv.Panel2Collapsed = False
+        Main.dgInv.ClearSelection()
+        Main.dgInv.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("InvNr").ToString = InvNr).Selected = True
+        Application.DoEvents()
+        Return Main.panKUInv.Panel2.Controls.OfType(Of ucDetails).First
+    End Function
+
     Private ReadOnly m_DialogActions As New List(Of KeyValuePair(Of Type, Action(Of Form)))
 
     ''' <summary>Runs Action once on the next open window of type T (a modal dialog the plug-in shows).</summary>
