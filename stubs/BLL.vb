@@ -38,7 +38,6 @@ Namespace ISH.BLL
 
         Public Shared Sub AddImageColumnToDG(dg As DataGridView, Name As String, Image As Image, Width As Integer)
             Dim col As New DataGridViewImageColumn With {.Name = Name, .Image = Image, .Width = Width}
-            col.DefaultCellStyle.NullValue = Image
             dg.Columns.Add(col)
             ' Mono paints an unbound image cell as an error image: the column's image is shown instead.
             AddHandler dg.CellFormatting, Sub(s, e) If e.ColumnIndex = col.Index AndAlso e.Value Is Nothing Then e.Value = Image

@@ -121,10 +121,8 @@ End Namespace
 Namespace ISH.RKVView.CommonUIControls.Tools
 
     Public Class DataGridViewServiceProvider
-        Private Shared ReadOnly m_Grids As New List(Of DataGridView)
-
+        ''' <summary>The host's grid services (layouts, export) are not rebuilt: nothing to register.</summary>
         Public Shared Sub Register(Grid As DataGridView)
-            If Not m_Grids.Contains(Grid) Then m_Grids.Add(Grid)
         End Sub
 
         Public Shared Sub Fill(Grid As DataGridView, Data As DataTable)
