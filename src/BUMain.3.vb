@@ -553,6 +553,7 @@ Partial Public Class BUMain
     End Sub
 
     Private Sub FillList(Optional Filter As String = "", Optional CompareLike As Boolean = True)
+        filterboxBuch.ManualFilter = If(chkRaumZuw.Checked, "IsNull(RKV_ID, '') = ''", Nothing)
         Me.dgInv.DataSource = m_Inventar
     End Sub
 

@@ -24,8 +24,19 @@ Namespace ISH
         Public Property FilterLabel As Label
         Public Property FilterPrefix As String
         Public Property FilterPrefixOr As Boolean
-        Public Property ManualFilter As String
         Public Property ManualFilterOr As Boolean
+
+        ''' <summary>A row filter of the plug-in's own, applied together with the typed text.</summary>
+        Public Property ManualFilter As String
+            Get
+                Return m_ManualFilter
+            End Get
+            Set(value As String)
+                m_ManualFilter = value
+                ApplyFilter()
+            End Set
+        End Property
+        Private m_ManualFilter As String
 
         Public Property FilterDelay As Integer
             Get
@@ -71,7 +82,9 @@ Namespace ISH
                     conditions.Add("Convert([" & col.ColumnName & "], 'System.String') LIKE '*" & text & "*'")
                 Next
             End If
-            table.DefaultView.RowFilter = String.Join(" OR ", conditions)
+            Dim filter = String.Join(" OR ", conditions)
+            If Not String.IsNullOrEmpty(ManualFilter) Then filter = If(filter = "", ManualFilter, "(" & filter & ") AND (" & ManualFilter & ")")
+            table.DefaultView.RowFilter = filter
             If FilterLabel IsNot Nothing Then FilterLabel.Text = "Anzahl: " & table.DefaultView.Count
         End Sub
     End Class

@@ -48,6 +48,21 @@ Public Class BuchlisteTests
             m.chkVerlieheneAnzeigen.Checked = False
             m.chkAusgebbareBuecher.Checked = True
             Assert.Equal("02,03,04,05,08,09,10", Shown(host))
+            m.chkAusgebbareBuecher.Checked = False
+            host.ds.ExcecuteNonQuery("update T_BU_INVENTAR set RKV_ID = '' where ID = 9")
+            m.chkRaumZuw.Checked = True
+            Assert.Equal("10", Shown(host))
+            m.cmdReload.PerformClick()
+            Assert.Equal("09,10", Shown(host))
+            Assert.Equal("Anzahl: 2", m.lblFilter.Text)
+            m.filterboxBuch.Text = "manz"
+            Warte(400)
+            Assert.Equal("09", Shown(host))
+            m.cmdReload.PerformClick()
+            Assert.Equal("09", Shown(host))
+            m.chkRaumZuw.Checked = False
+            Assert.Equal("01,09", Shown(host))
+            Assert.Equal("Anzahl: 2", m.lblFilter.Text)
         End Using
     End Sub
 
