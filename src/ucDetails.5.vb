@@ -216,7 +216,8 @@ Partial Public Class ucDetails
     End Sub
 
     ''' <summary>
-    ''' Counts, grids and staff data reload whatever the dialog result.
+    ''' The row takes the counts from the database, then counts, grids and staff data reload,
+    ''' whatever the dialog result.
     ''' </summary>
     Private Sub cmdAusgabe_Click(sender As Object, e As EventArgs) Handles cmdBuchAusgabe.Click
         Try
@@ -226,6 +227,12 @@ Partial Public Class ucDetails
             _form.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             _form.ShowDialog()
 
+            ' Die Zeile übernimmt die Anzahlen, die der Dialog geschrieben hat, sonst schreibt das nächste Speichern die alten zurück.
+            Dim buch As DataRow = DBLayer.GetBuchDetaildaten(m_ds, m_Row("ID")).Rows(0)
+            m_Row("Anzahl") = buch("Anzahl")
+            m_Row("AnzahlVerschenkt") = buch("AnzahlVerschenkt")
+            m_Row.AcceptChanges()
+            tbAnzahl.Text = m_Row("Anzahl")
             LoadAnzahlFreieBucher()
             LoadDatenTabelleAusgaben()
             RaiseEvent EventLoadPersonaldaten(Me, Nothing)
@@ -235,7 +242,8 @@ Partial Public Class ucDetails
     End Sub
 
     ''' <summary>
-    ''' Counts, grids and staff data reload whatever the dialog result.
+    ''' The row takes the counts from the database, then counts, grids and staff data reload,
+    ''' whatever the dialog result.
     ''' </summary>
     Private Sub cmdBuchRueckgabe_Click(sender As Object, e As EventArgs) Handles cmdBuchRueckgabe.Click
         Try
@@ -246,6 +254,12 @@ Partial Public Class ucDetails
             _form.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             _form.ShowDialog()
 
+            ' Die Zeile übernimmt die Anzahlen, die der Dialog geschrieben hat, sonst schreibt das nächste Speichern die alten zurück.
+            Dim buch As DataRow = DBLayer.GetBuchDetaildaten(m_ds, m_Row("ID")).Rows(0)
+            m_Row("Anzahl") = buch("Anzahl")
+            m_Row("AnzahlVerschenkt") = buch("AnzahlVerschenkt")
+            m_Row.AcceptChanges()
+            tbAnzahl.Text = m_Row("Anzahl")
             LoadAnzahlFreieBucher()
             LoadDatenTabelleAusgaben()
 

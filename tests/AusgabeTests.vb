@@ -14,6 +14,17 @@ Public Class AusgabeTests
         Return CInt(host.ds.GetValue(sql))
     End Function
 
+    ''' <summary>Saves another field of the open book and returns the counts the database then holds.</summary>
+    Private Shared Function NachSpeichern(host As TestHost, d As ucDetails, BuchID As Integer) As String
+        d.tabMain.SelectedTab = d.tpDetails2
+        Application.DoEvents()
+        d.txtBemerkung.Text = "gespeichert"
+        d.cmdSave1.PerformClick()
+        Assert.Equal("gespeichert", host.ds.GetValue("select Bemerkung from T_BU_INVENTAR where ID=" & BuchID))
+        d.tabMain.SelectedTab = d.tabAusRueck
+        Return String.Join("|", host.ds.GetFirstRow("select Anzahl, AnzahlVerschenkt from T_BU_INVENTAR where ID=" & BuchID).ItemArray)
+    End Function
+
     Private Shared Sub Waehle(g As DataGridView, Spalte As String, Wert As String)
         g.ClearSelection()
         g.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)(Spalte).ToString = Wert).Selected = True
@@ -60,32 +71,37 @@ Public Class AusgabeTests
     Public Sub SchenkungUndVerkaufSenkenDenBestand()
         Using host As New TestHost()
             host.ds.ExcecuteNonQuery("update T_HOST_SETTING set value='DRARALIO' where keyname='RKVView.Costumer'")
-            Dim f As New FBuchAusgabe(host.ds, 2)
-            f.Show()
-            Assert.Equal("Schenkung", f.cmbVergabetyp.Text)
-            f.tbAnzahl.Value = 2
-            f.cmdSave.PerformClick()
-            Assert.Contains("keine Person", host.Messages.Last)
-            f.cbFreieAusgabe.Text = "Pfarre Urfahr"
-            f.cmdSave.PerformClick()
-            Assert.Equal("3|2", String.Join("|", host.ds.GetFirstRow("select Anzahl, AnzahlVerschenkt from T_BU_INVENTAR where ID=2").ItemArray))
+            Dim d = Reiter(host, 2)
+            host.WhenShown(Of FBuchAusgabe)(Sub(f)
+                                                Assert.Equal("Schenkung", f.cmbVergabetyp.Text)
+                                                f.tbAnzahl.Value = 2
+                                                f.cmdSave.PerformClick()
+                                                Assert.Contains("keine Person", host.Messages.Last)
+                                                f.cbFreieAusgabe.Text = "Pfarre Urfahr"
+                                                f.cmdSave.PerformClick()
+                                            End Sub)
+            d.cmdBuchAusgabe.PerformClick()
+            Assert.Equal("3|2", NachSpeichern(host, d, 2))
             Assert.Equal(1, Zahl(host, "select count(*) from T_BU_AUSGABE_HISTORIE where AnFreierText='Pfarre Urfahr' and Art='Schenkung' and AnPNR is null"))
 
-            f = New FBuchAusgabe(host.ds, 2)
-            f.Show()
-            f.cmbVergabetyp.SelectedValue = 2
-            f.tbAusgabePers.Text = "Maier Karl"
-            f.tbAusgabePers.Tag = "1002;"
-            f.chkFreieEingabe.Checked = False
-            f.cmdSave.PerformClick()
-            Assert.Equal("2|2", String.Join("|", host.ds.GetFirstRow("select Anzahl, AnzahlVerschenkt from T_BU_INVENTAR where ID=2").ItemArray))
+            host.WhenShown(Of FBuchAusgabe)(Sub(f)
+                                                f.cmbVergabetyp.SelectedValue = 2
+                                                f.tbAusgabePers.Text = "Maier Karl"
+                                                f.tbAusgabePers.Tag = "1002;"
+                                                f.chkFreieEingabe.Checked = False
+                                                f.cmdSave.PerformClick()
+                                            End Sub)
+            d.cmdBuchAusgabe.PerformClick()
+            Assert.Equal("2|2", NachSpeichern(host, d, 2))
+            Assert.Equal("2", d.tbAnzahl.Text)
+            Assert.Equal(2, CType(host.Main.dgInv.SelectedRows(0).DataBoundItem, DataRowView)("Anzahl"))
             Assert.Equal(1, Zahl(host, "select count(*) from T_BU_AUSGABE_HISTORIE where AnPNR='1002;' and Art='Verkauf' and BuchID=2"))
             Assert.Equal(5, Zahl(host, "select count(*) from T_BU_AUSGABE"))
 
-            f = New FBuchAusgabe(host.ds, 2)
-            f.Show()
-            f.tbAusgabePers.Text = "Maier Karl"
-            f.cmdSave.PerformClick()
+            Dim ohneAnzahl As New FBuchAusgabe(host.ds, 2)
+            ohneAnzahl.Show()
+            ohneAnzahl.tbAusgabePers.Text = "Maier Karl"
+            ohneAnzahl.cmdSave.PerformClick()
             Assert.Contains("keine Anzahl", host.Messages.Last)
         End Using
     End Sub
@@ -111,7 +127,7 @@ Public Class AusgabeTests
                                                   f.cmdRueckgabe.PerformClick()
                                               End Sub)
             d.cmdBuchRueckgabe.PerformClick()
-            Assert.Equal("2|1", String.Join("|", host.ds.GetFirstRow("select Anzahl, AnzahlVerschenkt from T_BU_INVENTAR where ID=4").ItemArray))
+            Assert.Equal("2|1", NachSpeichern(host, d, 4))
             Assert.Equal("1", d.lbAnzahlVerschenkterBuecher.Text)
             Assert.Equal(1, Zahl(host, "select count(*) from T_BU_AUSGABE_HISTORIE where BuchID=4 and Art='Rückgabe Schenkung'"))
         End Using
