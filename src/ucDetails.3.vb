@@ -383,6 +383,8 @@ Partial Public Class ucDetails
                                     cmbTyp.SelectedItem = "keine Auswahl"
                                 ElseIf ctrl Is cmbStatus Then
                                     cmbStatus.SelectedItem = "keine Auswahl"
+                                ElseIf TypeOf ctrl Is DateTimePicker Then
+                                    CType(ctrl, DateTimePicker).Checked = False
                                 End If
 
                             End If

@@ -112,10 +112,16 @@ Namespace ISH.BLL.LROOE
                 sql = sql.Replace(p.Key, p.Value)
             Next
             Dim data As New DataTable
-            Using cmd = m_Connection.CreateCommand()
-                cmd.CommandText = ISHDataSource.ToSqlite(sql)
-                data.Load(cmd.ExecuteReader())
-            End Using
+            Try
+                Using cmd = m_Connection.CreateCommand()
+                    cmd.CommandText = ISHDataSource.ToSqlite(sql)
+                    data.Load(cmd.ExecuteReader())
+                End Using
+            Catch ex As Exception
+                ' A report whose parameters only its own caller sets (e.g. "Ausgabe") fails here.
+                LogHandler.ShowError(GetType(FReports), "Fehler beim Erstellen des Berichts " & SelectedReport & vbNewLine & ex.Message, ex)
+                Return
+            End Try
             Dim e As New UpdateReportDataSetEventArgs(SelectedReport, data)
             RaiseEvent UpdateReportDataSetEvent(Me, e)
             Dim shown = If(e.UpdatedData, data)

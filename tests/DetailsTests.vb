@@ -21,6 +21,16 @@ Public Class DetailsTests
             host.Main.cmdReload.PerformClick()
             d = host.Details("BNR-0001")
             Assert.Equal({"AVG Neu", "Broschüre", "4800 Archiv", "Schulbibliothek Wels"}, {d.txtTitel.Text, d.cmbTyp.Text, d.cmbKostenstellen.Text, d.cmbBibliothek.Text})
+
+            ' BNR-0004 has no purchase date: the picker shows none until one is set and saved.
+            d = host.Details("BNR-0004")
+            d.tabMain.SelectedTab = d.tpDetails2
+            Application.DoEvents()
+            Assert.False(d.dtAnkaufsDatum.Checked)
+            d.dtAnkaufsDatum.Checked = True
+            d.dtAnkaufsDatum.Value = New Date(2025, 5, 6)
+            d.cmdSave1.PerformClick()
+            Assert.Equal("2025-05-06", Format(host.ds.GetValue("select Ankaufsdatum from T_BU_INVENTAR where ID=4"), "yyyy-MM-dd"))
         End Using
     End Sub
 
