@@ -188,6 +188,17 @@ Partial Public Class ucDetails
     End Sub
 
     ''' <summary>
+    ''' The row takes the counts an issue or return dialog wrote, so the next save keeps them.
+    ''' </summary>
+    Private Sub LoadBuchAnzahl()
+        Dim buch As DataRow = DBLayer.GetBuchDetaildaten(m_ds, m_Row("ID")).Rows(0)
+        m_Row("Anzahl") = buch("Anzahl")
+        m_Row("AnzahlVerschenkt") = buch("AnzahlVerschenkt")
+        m_Row.AcceptChanges()
+        tbAnzahl.Text = m_Row("Anzahl")
+    End Sub
+
+    ''' <summary>
     ''' After a confirmed purchase, the dialog's new counts go into m_Row and the text boxes, then
     ''' the counts and grids reload.
     ''' </summary>
@@ -227,12 +238,7 @@ Partial Public Class ucDetails
             _form.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             _form.ShowDialog()
 
-            ' Die Zeile übernimmt die Anzahlen, die der Dialog geschrieben hat, sonst schreibt das nächste Speichern die alten zurück.
-            Dim buch As DataRow = DBLayer.GetBuchDetaildaten(m_ds, m_Row("ID")).Rows(0)
-            m_Row("Anzahl") = buch("Anzahl")
-            m_Row("AnzahlVerschenkt") = buch("AnzahlVerschenkt")
-            m_Row.AcceptChanges()
-            tbAnzahl.Text = m_Row("Anzahl")
+            LoadBuchAnzahl()
             LoadAnzahlFreieBucher()
             LoadDatenTabelleAusgaben()
             RaiseEvent EventLoadPersonaldaten(Me, Nothing)
@@ -254,12 +260,7 @@ Partial Public Class ucDetails
             _form.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             _form.ShowDialog()
 
-            ' Die Zeile übernimmt die Anzahlen, die der Dialog geschrieben hat, sonst schreibt das nächste Speichern die alten zurück.
-            Dim buch As DataRow = DBLayer.GetBuchDetaildaten(m_ds, m_Row("ID")).Rows(0)
-            m_Row("Anzahl") = buch("Anzahl")
-            m_Row("AnzahlVerschenkt") = buch("AnzahlVerschenkt")
-            m_Row.AcceptChanges()
-            tbAnzahl.Text = m_Row("Anzahl")
+            LoadBuchAnzahl()
             LoadAnzahlFreieBucher()
             LoadDatenTabelleAusgaben()
 
