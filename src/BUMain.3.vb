@@ -396,15 +396,15 @@ Partial Public Class BUMain
             If cmbFilter.SelectedValue <> -1 Then
                 If cmbFilter.SelectedValue = 1 Then
                     ' The range is inclusive at both ends and compares dates only. Style 103
-                    ' reads day/month/year, so the text from ToString must be in that order.
-                    qry += "and convert(date,verleihdatum,103) >= convert(date,'" & dtpFilterVon.Value.ToString & "',103) and" & ControlChars.CrLf
-                    qry += " convert(date,verleihdatum,103) <= convert(date,'" & dtpFilterBis.Value.ToString & "',103) " & ControlChars.CrLf
+                    ' reads day/month/year, so the dates are written in that order.
+                    qry += "and convert(date,verleihdatum,103) >= convert(date,'" & dtpFilterVon.Value.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture) & "',103) and" & ControlChars.CrLf
+                    qry += " convert(date,verleihdatum,103) <= convert(date,'" & dtpFilterBis.Value.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture) & "',103) " & ControlChars.CrLf
                 ElseIf cmbFilter.SelectedValue = 2 Then
-                    qry += "and convert(date,VorrRueckgabe,103) >= convert(date,'" & dtpFilterVon.Value.ToString & "',103) and" & ControlChars.CrLf
-                    qry += " convert(date,VorrRueckgabe,103) <= convert(date,'" & dtpFilterBis.Value.ToString & "',103) " & ControlChars.CrLf
+                    qry += "and convert(date,VorrRueckgabe,103) >= convert(date,'" & dtpFilterVon.Value.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture) & "',103) and" & ControlChars.CrLf
+                    qry += " convert(date,VorrRueckgabe,103) <= convert(date,'" & dtpFilterBis.Value.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture) & "',103) " & ControlChars.CrLf
                 ElseIf cmbFilter.SelectedValue = 3 Then
-                    qry += "and convert(date,TatsRueckgabe,103) >= convert(date,'" & dtpFilterVon.Value.ToString & "',103) and" & ControlChars.CrLf
-                    qry += " convert(date,TatsRueckgabe,103) <= convert(date,'" & dtpFilterBis.Value.ToString & "',103) " & ControlChars.CrLf
+                    qry += "and convert(date,TatsRueckgabe,103) >= convert(date,'" & dtpFilterVon.Value.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture) & "',103) and" & ControlChars.CrLf
+                    qry += " convert(date,TatsRueckgabe,103) <= convert(date,'" & dtpFilterBis.Value.ToString("dd.MM.yyyy", Globalization.CultureInfo.InvariantCulture) & "',103) " & ControlChars.CrLf
                 End If
 
             End If
@@ -538,7 +538,10 @@ Partial Public Class BUMain
             End If
 
             For Each col As DataGridViewColumn In dgInv.Columns
+                ' Each column gets its entry once, however often the data is loaded.
+                If cmnuFilter.Items.ContainsKey(col.Name) Then Continue For
                 Dim iOpt As ToolStripMenuItem = cmnuFilter.Items.Add(col.HeaderText)
+                iOpt.Name = col.Name
                 iOpt.CheckOnClick = True
                 iOpt.Checked = True
             Next

@@ -17,7 +17,7 @@ Partial Public Class BUMain
     Private Sub mnuDelete_Click(sender As Object, e As EventArgs) Handles mnuDelete.Click
         If dgInv.SelectedRows.Count > 0 Then
             Dim drView As DataRowView = dgInv.SelectedRows(0).DataBoundItem
-            If MsgBox("Wollen Sie dieses Buch(" & drView.Item("invnr") & ") wirklich löschen?", vbQuestion Or vbYesNo Or vbCritical, "Löschen...") = vbYes Then
+            If MsgBox("Wollen Sie dieses Buch(" & drView.Item("invnr") & ") wirklich löschen?", vbQuestion Or vbYesNo, "Löschen...") = vbYes Then
                 ' Deletion only sets the del flag in the database; the local row is removed and
                 ' accepted so it does not linger as a pending change.
                 m_ds.ExcecuteNonQuery("update T_BU_INVENTAR set del=1 WHERE ID=" & CLng(drView.Item("ID")))
@@ -54,6 +54,7 @@ Partial Public Class BUMain
         Else
             m_Inventar.Rows.Remove(ucDet.NewRow)
         End If
+        oFrm.Dispose()
 
     End Sub
 
@@ -153,6 +154,7 @@ Partial Public Class BUMain
             oFrm.StartPosition = FormStartPosition.CenterParent
             oFrm.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon())
             oFrm.ShowDialog()
+            oFrm.Dispose()
             LoadData()
         Catch ex As Exception
             MsgBox("Fehler beim kopieren. " & ex.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly)
@@ -447,7 +449,7 @@ Partial Public Class BUMain
                     Dim ms As Object
                     ms = New MemoryStream
                     oBitmap2.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
-                    Dim barSave(ms.Length) As Byte
+                    Dim barSave(ms.Length - 1) As Byte
                     ' Save leaves the stream at its end, so it is rewound before the bytes are
                     ' read back.
                     ms.Position = 0

@@ -113,6 +113,7 @@ Partial Public Class BUMain
             fReturn.StartPosition = FormStartPosition.CenterParent
             fReturn.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon())
             fReturn.ShowDialog()
+            fReturn.Dispose()
         Catch ex As Exception
             LogHandler.ShowError(GetType(BUMain), "Fehler bei der Rückgabe " & vbNewLine & ex.Message, ex)
         End Try
@@ -148,6 +149,7 @@ Partial Public Class BUMain
                 fReturn.StartPosition = FormStartPosition.CenterParent
                 fReturn.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon())
                 fReturn.ShowDialog()
+                fReturn.Dispose()
                 ' Reloading after the dialog closes shows whatever the return dialog changed.
                 LoadDetaildatenZuPerson(rv("valuemember"), rv("vergebenAnText").ToString)
             End If
@@ -264,6 +266,7 @@ Partial Public Class BUMain
             fEditBib.StartPosition = FormStartPosition.CenterParent
             fEditBib.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon())
             fEditBib.ShowDialog()
+            fEditBib.Dispose()
 
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucDetails), "Fehler " & vbNewLine & ex.Message, ex)

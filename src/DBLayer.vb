@@ -99,9 +99,9 @@ Public Class DBLayer
     Public Shared Function SetRueckgabedatum(ds As ISHDataSource, BuchID As Integer, Rueckgabedatum As Date) As Boolean
 
         Try
-            ' Style 104 reads the text as dd.mm.yyyy, so the string Visual Basic builds from the
-            ' Date must come out in that day-month order.
-            Dim SQL As String = "update t_bu_inventar set TatsRueckgabe =convert(datetime,'" & Rueckgabedatum & "',104) where id=" & BuchID
+            ' Style 104 reads the text as dd.mm.yyyy, so the Date is written in that day-month
+            ' order whatever the user's culture.
+            Dim SQL As String = "update t_bu_inventar set TatsRueckgabe =convert(datetime,'" & Rueckgabedatum.ToString("dd.MM.yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',104) where id=" & BuchID
             ds.ExcecuteNonQuery(SQL)
             Return True
         Catch ex As Exception
@@ -116,7 +116,7 @@ Public Class DBLayer
         Try
             ' Same rule as the return date: the Date is turned into text here, and style 104
             ' expects dd.mm.yyyy.
-            Dim SQL As String = "update t_bu_inventar set Verleihdatum =convert(datetime,'" & Verleihdatum & "',104) where id=" & BuchID
+            Dim SQL As String = "update t_bu_inventar set Verleihdatum =convert(datetime,'" & Verleihdatum.ToString("dd.MM.yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "',104) where id=" & BuchID
             ds.ExcecuteNonQuery(SQL)
             Return True
         Catch ex As Exception
@@ -272,6 +272,7 @@ Public Class DBLayer
             imHistorieInsert.AddDataParameter("crdat", Now())
             imHistorieInsert.AddDataParameter("cruid", LROOESecurityProvider.CurrentUser.ID)
             imHistorieInsert.PerformInsert()
+            Return True
         Catch ex As Exception
             ISH.LogHandler.ShowError(GetType(DBLayer), "Fehler beim Schreiben der Historie eines Buches " & ex.Message, ex)
             Return False
@@ -369,7 +370,7 @@ Public Class DBLayer
             SQL += " from T_BU_AUSGABE ausg" & vbCrLf
             SQL += "left join T_FMS_Person pers on pers.pnr = replace(ausg.VergebenAnPNR,';','')" & vbCrLf
             SQL += "union all" & vbCrLf
-            SQL += "select isnull(his.AnPNR,-1),his.AnFreierText,isnull(his.anpnr,his.AnFreierText) as AusgegebenAn,convert(date,AusgabeWann,103) as AusgegebenWannFormated" & vbCrLf
+            SQL += "select isnull(his.AnPNR,-1),his.AnFreierText,isnull(pers.IDENT,his.AnFreierText) as AusgegebenAn,convert(date,AusgabeWann,103) as AusgegebenWannFormated" & vbCrLf
             SQL += ",art" & vbCrLf
             SQL += "from T_BU_AUSGABE_HISTORIE his" & vbCrLf
             SQL += "left join t_fms_person pers on pers.pnr = replace(his.AnPNR,';','')" & vbCrLf
@@ -453,7 +454,7 @@ Public Class DBLayer
     ''' </summary>
     Public Shared Function UpdateAnzahlSchenkungRetour(ds As ISHDataSource, AnzahlAenderung As Integer, BuchAutoID As Integer) As Boolean
         Try
-            Dim SQL As String = "update t_bu_inventar set anzahlverschenkt=anzahlverschenkt-" & AnzahlAenderung
+            Dim SQL As String = "update t_bu_inventar set anzahlverschenkt=anzahlverschenkt-(" & AnzahlAenderung & ")"
             SQL += ",anzahl=anzahl+" & AnzahlAenderung & vbCrLf
             SQL += "where id =" & BuchAutoID
             ds.ExcecuteNonQuery(SQL)

@@ -140,11 +140,11 @@ Public Class FBuchAusgabe
                                 "Die Anzahl der vorhandenen Bücher wurde reduziert", vbInformation)
                         Me.Close()
                     Else
-                        Dim success = False
+                        Dim success = True
                         ' Each copy is booked with its own call, e.g. an Anzahl of 3 makes three
-                        ' calls. success becomes True if any single call returns True.
+                        ' calls. success stays True only if every call returns True.
                         For i As Integer = 1 To Convert.ToInt32(tbAnzahl.Value)
-                            If DBLayer.BuchAusgabe(m_ds, m_BuchAutoID,
+                            If Not DBLayer.BuchAusgabe(m_ds, m_BuchAutoID,
                                                        chkFreieEingabe.Checked,
                                                        cbFreieAusgabe.Text.ToString,
                                                        tbAusgabePers.Tag,
@@ -153,7 +153,7 @@ Public Class FBuchAusgabe
                                                        cmbVergabetyp.SelectedValue,
                                                        dtpVorlRueckgabeDatum.Value,
                                                        dtpVorlRueckgabeDatum.Checked) Then
-                                success = True
+                                success = False
                             End If
                         Next
                         If success Then

@@ -93,7 +93,7 @@ Public Class FBuchRueckgabe
         Me.Close()
     End Sub
 
-    Private Sub TRVRueckgabe_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TRVRueckgabe.NodeMouseClick
+    Private Sub TRVRueckgabe_AfterCheck(sender As Object, e As TreeViewEventArgs) Handles TRVRueckgabe.AfterCheck
         CheckNodeCheckedState()
     End Sub
 

@@ -90,8 +90,10 @@ Public Class FPersonBuchRuckgabe
 
     Private Sub cmdRueckgabe_Click(sender As Object, e As EventArgs) Handles cmdRueckgabe.Click
         Try
+            Dim rueckgabeCount As Integer = 0
             For Each node As TreeNode In TRVRueckgabe.Nodes
                 If node.Checked Then
+                    rueckgabeCount += 1
                     Dim row As DataRow = node.Tag
                     ' Each ticked book is recorded with its own call. If one call throws, the
                     ' books already processed stay recorded, the loop stops, and neither the
@@ -99,6 +101,10 @@ Public Class FPersonBuchRuckgabe
                     DBLayer.BuchRueckgabe(m_ds, row("autoUID"), row, tbAnmerkung.Text.ToString, dtpRueckgabe.Value)
                 End If
             Next
+            If rueckgabeCount = 0 Then
+                MsgBox("Es ist kein Buch für die Rückgabe ausgewählt.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
             MsgBox("Die Rückgabe war erfolgreich", MsgBoxStyle.Information)
             Me.Close()
         Catch ex As Exception
@@ -122,6 +128,7 @@ Public Class FPersonBuchRuckgabe
             ' On a DropDownList, setting Text selects the matching entry, which fires
             ' SelectedIndexChanged and reloads the tree.
             cmbPersauswahl.Text = f.AuswahlString
+            f.Dispose()
         Catch ex As Exception
             ISH.LogHandler.ShowError(GetType(FPersonBuchRuckgabe), "Fehler bei der Auswahl der Personen " & ex.Message, ex)
         End Try

@@ -97,8 +97,8 @@ Module M_Shared
             ' In VB a Nothing string compares equal to String.Empty, so a path that was not found
             ' skips the file open.
             If FN <> String.Empty Then
-                Using fs = New System.IO.FileStream(FN, FileMode.Open, FileAccess.Read)
-                    Return Bitmap.FromStream(fs)
+                Using fs = New System.IO.FileStream(FN, FileMode.Open, FileAccess.Read), img = Bitmap.FromStream(fs)
+                    Return New Bitmap(img)
                 End Using
             End If
         Catch ex As Exception

@@ -192,7 +192,7 @@ Partial Public Class ucDetails
             FillComboDistinct("Status", "T_BU_INVENTAR", cmbStatus)
             LoadComboKostenstelle()
         Catch ex As Exception
-
+            ISH.LogHandler.ShowError(GetType(ucDetails), "Fehler beim Befüllen der Auswahllisten " & vbCrLf & ex.Message, ex)
         End Try
     End Sub
 
@@ -209,7 +209,7 @@ Partial Public Class ucDetails
                 Cmb.Items.Add(z.Item(Field))
             Next
         Catch ex As Exception
-
+            ISH.LogHandler.ShowError(GetType(ucDetails), "Fehler beim Befüllen der Auswahl " & Field & vbCrLf & ex.Message, ex)
         End Try
     End Sub
 
@@ -331,6 +331,8 @@ Partial Public Class ucDetails
                             cmdSave.PerformClick()
                         ElseIf tabMain.SelectedTab Is tpDetails2 Then
                             cmdSave1.PerformClick()
+                        Else
+                            cmdSave_Click(Me, Nothing)
                         End If
                     End If
                 End If
@@ -514,7 +516,7 @@ Partial Public Class ucDetails
                     If ctrl.Text = String.Empty Then
                         errPro.SetError(ctrl, "Feld muß ausgefüllt werden!")
                         e.Cancel = True
-                    Else
+                    ElseIf Not e.Cancel Then
                         errPro.SetError(ctrl, String.Empty)
                     End If
                 End If

@@ -119,10 +119,9 @@ Partial Public Class ucDetails
         ' Removes the trailing comma, so "A,B," becomes "A,B".
         sql &= "(" & ColumnNames.TrimEnd(","c) & ") VALUES (" & Values.TrimEnd(","c) & ")"
         m_ds.ExcecuteNonQuery(sql, Parameters.ToArray)
-        ' The new ID is read back as the highest ID in T_BU_INVENTAR, so this relies on this
-        ' insert being the latest one. It must be set before the history entry, which needs the
-        ' ID.
-        m_Row.Item("id") = FMCommon.GetMaxAutoIDFromTable(m_ds, "t_bu_inventar", "ID")
+        ' The new ID is the identity this connection's insert created, whatever other users
+        ' insert meanwhile. It must be set before the history entry, which needs the ID.
+        m_Row.Item("id") = m_ds.GetValue("select @@identity")
         m_Row.EndEdit()
         m_Row.AcceptChanges()
         If chkBelegexemplar.Checked Then
@@ -177,9 +176,9 @@ Partial Public Class ucDetails
         cmdSave.Enabled = False
         cmdSave1.Enabled = False
       End If
-      ' Both date pickers are unchecked after every successful save, including a save made while
-      ' lending.
-      dtAnkaufsDatum.Checked = False
+      ' The lending date picker is unchecked after every successful save, including a save made
+      ' while lending; the purchase date picker stays ticked while the row holds a date.
+      dtAnkaufsDatum.Checked = Not IsDBNull(m_Row("Ankaufsdatum"))
       dtpVerleih.Checked = False
     Catch ex As Exception
       MsgBox("Fehler beim Speichern der Daten!" & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Fehler...")
@@ -298,6 +297,7 @@ Partial Public Class ucDetails
       fTest.StartPosition = FormStartPosition.CenterParent
       ' Abbrechen lässt die gewählte Kostenstelle stehen.
       If fTest.ShowDialog() = DialogResult.OK Then cmbKostenstellen.SelectedValue = fTest.AuswahlString
+      fTest.Dispose()
     Catch ex As Exception
       LogHandler.ShowError(GetType(ucDetails), "Fehler bei der Auswahl " & ex.Message, ex)
     End Try
@@ -363,7 +363,7 @@ Partial Public Class ucDetails
       If m_bg.IsBusy Then
         m_bg.CancelAsync()
         Dim cnt As Integer = 0
-        While m_bg.CancellationPending
+        While m_bg.IsBusy
           Threading.Thread.Sleep(200)
           Application.DoEvents()
           cnt += 1
@@ -396,7 +396,7 @@ Partial Public Class ucDetails
     Try
       Dim bmp As Bitmap
       bmp = DocumentHelper.GetImageFromDatabaseDocument(m_ds, CInt(e.Argument), "Bitmap")
-      imgPreview.Image = bmp
+      e.Result = bmp
     Catch ex As Exception
       LogHandler.ShowError(GetType(ucDetails), "Fehler beim Laden des Bildes (" & m_Row.Item("invnr") & vbNewLine & ex.Message, ex)
     Finally
@@ -426,6 +426,8 @@ Partial Public Class ucDetails
             lblNoImFound.Text = "Der Dokumentenserver hat leider nicht in der Vorgegebenen Zeit reagiert! Der Vorgang wurde abgebrochen."
             imgPreview.Visible = True
           End If
+        ElseIf TypeOf e.Result Is Image Then
+          imgPreview.Image = e.Result
         ElseIf TypeOf e.Result Is DocJob Then
           Dim basepath As String = DocServer.SettingDocServerPath
           Dim verifypath As String = DocServer.SettingDocServerVerifyPath

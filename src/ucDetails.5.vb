@@ -221,6 +221,7 @@ Partial Public Class ucDetails
                 LoadAnzahlFreieBucher()
                 LoadDatenTabelleAusgaben()
             End If
+            _form.Dispose()
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucDetails), "Fehler beim Hinzufügen von Büchern(Anzahl) " & vbNewLine & ex.Message, ex)
         End Try
@@ -237,6 +238,7 @@ Partial Public Class ucDetails
             _form.StartPosition = FormStartPosition.CenterParent
             _form.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             _form.ShowDialog()
+            _form.Dispose()
 
             LoadBuchAnzahl()
             LoadAnzahlFreieBucher()
@@ -259,6 +261,7 @@ Partial Public Class ucDetails
             _form.StartPosition = FormStartPosition.CenterParent
             _form.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
             _form.ShowDialog()
+            _form.Dispose()
 
             LoadBuchAnzahl()
             LoadAnzahlFreieBucher()

@@ -56,10 +56,6 @@ Namespace ISH.BLL
             Next
         End Sub
 
-        Public Shared Function GetMaxAutoIDFromTable(ds As ISHDataSource, Table As String, Column As String) As Integer
-            Return CInt(ds.GetValue("select max(" & Column & ") from " & Table))
-        End Function
-
         Public Shared Function GetGroupIdsByUserID(ds As ISHDataSource, UserID As Integer) As List(Of String)
             Return ds.RunQuery("select GroupID from T_HOST_USERGROUP where UserID=" & UserID).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToList
         End Function

@@ -81,8 +81,8 @@ Namespace ISH.XMLStructure
 
         ''' <summary>
         ''' Rewrites what SQLite reads otherwise than SQL Server, outside string literals: isnull, len,
-        ''' left, convert to date/datetime (a dd.mm.yyyy literal becomes ISO), string + and
-        ''' insert into t (...) (select ...).
+        ''' left, @@identity, convert to date/datetime (a dd.mm.yyyy literal becomes ISO), string +
+        ''' and insert into t (...) (select ...).
         ''' </summary>
         Public Shared Function ToSqlite(sql As String) As String
             sql = Regex.Replace(sql, "convert\(\s*(date|datetime)\s*,\s*('[^']*'|[^,()]+)\s*,\s*\d+\s*\)",
@@ -94,6 +94,7 @@ Namespace ISH.XMLStructure
                 Dim code = parts(i)
                 code = Regex.Replace(code, "\bisnull\(", "ifnull(", RegexOptions.IgnoreCase)
                 code = Regex.Replace(code, "\blen\(", "length(", RegexOptions.IgnoreCase)
+                code = Regex.Replace(code, "@@identity\b", "last_insert_rowid()", RegexOptions.IgnoreCase)
                 code = Regex.Replace(code, "\bleft\(([^,()]+),\s*(\d+)\)", "substr($1,1,$2)", RegexOptions.IgnoreCase)
                 code = Regex.Replace(code, "\+(?!\s*-?\d)", "||")
                 parts(i) = code

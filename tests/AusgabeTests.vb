@@ -30,10 +30,11 @@ Public Class AusgabeTests
         g.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)(Spalte).ToString = Wert).Selected = True
     End Sub
 
+    ''' <summary>Ticks the node as a click on its box does under Windows: the click comes first, then the tick.</summary>
     Private Shared Sub Ankreuzen(t As TreeView, Text As String)
         Dim n = t.Nodes.Cast(Of TreeNode).First(Function(x) x.Text = Text)
-        n.Checked = True
         GetType(TreeView).GetMethod("OnNodeMouseClick", Intern).Invoke(t, {New TreeNodeMouseClickEventArgs(n, MouseButtons.Left, 1, 0, 0)})
+        n.Checked = True
     End Sub
 
     ''' <summary>Clicks the cell of the person's row in the persons tab.</summary>
@@ -110,13 +111,18 @@ Public Class AusgabeTests
     Public Sub RueckgabeLoeschtAusgabeUndHoltGeschenkteZurueck()
         Using host As New TestHost()
             Dim d = Reiter(host, 2)
+            Dim freigegeben As Boolean
             host.WhenShown(Of FBuchRueckgabe)(Sub(f)
                                                   Assert.False(f.cmdRueckgabe.Enabled)
                                                   Ankreuzen(f.TRVRueckgabe, "Maier Karl")
+                                                  freigegeben = f.cmdRueckgabe.Enabled
                                                   f.tbAnmerkung.Text = "zurück"
                                                   f.cmdRueckgabe.PerformClick()
+                                                  ' Closed here as well, so that a disabled button ends the dialog too.
+                                                  f.Close()
                                               End Sub)
             d.cmdBuchRueckgabe.PerformClick()
+            Assert.True(freigegeben)
             Assert.Equal(0, Zahl(host, "select count(*) from T_BU_AUSGABE where VergebenAnPNR='1002;'"))
             Assert.Equal(1, Zahl(host, "select count(*) from T_BU_AUSGABE_HISTORIE where AnPNR='1002;' and Art='Rückgabe' and Anmerkung='zurück'"))
             Assert.Equal("4", d.lbAnzahlFreieBuecher.Text)
@@ -130,6 +136,9 @@ Public Class AusgabeTests
             Assert.Equal("2|1", NachSpeichern(host, d, 4))
             Assert.Equal("1", d.lbAnzahlVerschenkterBuecher.Text)
             Assert.Equal(1, Zahl(host, "select count(*) from T_BU_AUSGABE_HISTORIE where BuchID=4 and Art='Rückgabe Schenkung'"))
+            ' A negative change gives copies away again.
+            DBLayer.UpdateAnzahlSchenkungRetour(host.ds, -1, 4)
+            Assert.Equal("1|2", String.Join("|", host.ds.GetFirstRow("select Anzahl, AnzahlVerschenkt from T_BU_INVENTAR where ID=4").ItemArray))
         End Using
     End Sub
 
@@ -147,8 +156,10 @@ Public Class AusgabeTests
             Assert.Equal({False, False}, buecher.Rows.Cast(Of DataGridViewRow).Select(Function(r) CBool(r.Cells("colCHKReport").Value)))
 
             ' Opened for the free-text person, switched to Huber Anna through the selection dialog.
+            Dim personen As New List(Of String)
             host.WhenShown(Of FPersonBuchRuckgabe)(Sub(f)
                                                        Assert.Equal("Gemeinde Leonding", f.cmbPersauswahl.Text)
+                                                       personen.AddRange(CType(f.cmbPersauswahl.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("AusgegebenAn").ToString))
                                                        host.WhenShown(Of ISH.BLL.FAuswahl)(Sub(a)
                                                                                                Waehle(a.Controls.OfType(Of DataGridView).First, "AusgegebenAn", "Huber Anna")
                                                                                                a.AcceptButton.PerformClick()
@@ -158,6 +169,8 @@ Public Class AusgabeTests
                                                        f.cmdRueckgabe.PerformClick()
                                                    End Sub)
             PersonKlicken(host, "Gemeinde Leonding", "colRueckgabe")
+            ' Gift recipients are listed by name.
+            Assert.Contains("Berger Eva", personen)
             Assert.Equal(0, Zahl(host, "select count(*) from T_BU_AUSGABE where BuchID=6"))
             Assert.Equal(1, Zahl(host, "select count(*) from T_BU_AUSGABE_HISTORIE where BuchID=6 and AnPNR='1001;' and Art='Rückgabe'"))
 

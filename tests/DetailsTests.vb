@@ -31,6 +31,20 @@ Public Class DetailsTests
             d.dtAnkaufsDatum.Value = New Date(2025, 5, 6)
             d.cmdSave1.PerformClick()
             Assert.Equal("2025-05-06", Format(host.ds.GetValue("select Ankaufsdatum from T_BU_INVENTAR where ID=4"), "yyyy-MM-dd"))
+            ' Saving another field afterwards keeps the date.
+            d.txtVerlag.Text = "Thienemann Verlag"
+            d.cmdSave1.PerformClick()
+            Assert.Equal("2025-05-06", Format(host.ds.GetValue("select Ankaufsdatum from T_BU_INVENTAR where ID=4"), "yyyy-MM-dd"))
+
+            ' Changed, then another tab and another book clicked: answered "Ja", the change is saved.
+            Dim g = host.Main.dgInv
+            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(z) z.Cells(1).Value = "BNR-0004").Cells(1)
+            d.txtBemerkung.Text = "vor dem Wechsel"
+            d.tabMain.SelectedTab = d.tpImage
+            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).First(Function(z) z.Cells(1).Value = "BNR-0001").Cells(1)
+            Assert.Equal("vor dem Wechsel", host.ds.GetValue("select Bemerkung from T_BU_INVENTAR where ID=4"))
+            Assert.Equal("Die kleine Hexe", CType(host.Main.dgInv.DataSource, DataTable).Select("ID=4")(0)("Titel"))
+            Assert.Equal("AVG Neu", CType(host.Main.dgInv.DataSource, DataTable).Select("ID=1")(0)("Titel"))
         End Using
     End Sub
 

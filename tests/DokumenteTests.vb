@@ -76,6 +76,8 @@ Public Class DokumenteTests
     Public Sub BildvorschauZeigtOeffnetLoeschtUndNimmtNeueBilder()
         Using host As New TestHost()
             Dim details = ZeigeDetails(host)
+            ' The picture is loaded in the background but shown from the window's thread.
+            Control.CheckForIllegalCrossThreadCalls = True
             details.tabMain.SelectedTab = details.tpImage
             Waehle(host, "BNR-0005")
             Assert.Null(details.imgPreview.Image)
@@ -102,6 +104,7 @@ Public Class DokumenteTests
             details.cmdNewImage.PerformClick()
             Assert.Equal(New Size(40, 60), Bild(host).Size)
             Assert.Equal("Umschlag.png", host.ds.GetValue("select filename from t_doc_ext where categoryid=2085 and wid=10 and rkv_id='BNR-0002'"))
+            Control.CheckForIllegalCrossThreadCalls = False
         End Using
     End Sub
 
