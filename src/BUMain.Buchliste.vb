@@ -87,7 +87,7 @@ Partial Public Class BUMain
         Me.ContainerFormMenu.Visible = False
 
         'MinimumSize setzen
-        ContainerForm.MinimumSize = New Size(Me.MinimumSize.Width + DOC_WID, Me.MinimumSize.Height + 30)
+        ContainerForm.MinimumSize = New Size(Me.MinimumSize.Width + 10, Me.MinimumSize.Height + 30)
 
         'Fenstericon setzen
         ContainerForm.Icon = System.Drawing.Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
@@ -329,7 +329,7 @@ Partial Public Class BUMain
                 ' Five nested rectangles are drawn largest first, each inset by one more step,
                 ' so they show as brown, burlywood, light yellow, burlywood and brown rings
                 ' around the image.
-                e.Graphics.FillRectangle(Brushes.Brown, posPeople.X - 5 * CountborderTicks, posPeople.Y - 5 * CountborderTicks, szWidth + DOC_WID * CountborderTicks, szHeight + DOC_WID * CountborderTicks)
+                e.Graphics.FillRectangle(Brushes.Brown, posPeople.X - 5 * CountborderTicks, posPeople.Y - 5 * CountborderTicks, szWidth + 10 * CountborderTicks, szHeight + 10 * CountborderTicks)
                 e.Graphics.FillRectangle(Brushes.BurlyWood, posPeople.X - 4 * CountborderTicks, posPeople.Y - 4 * CountborderTicks, szWidth + 8 * CountborderTicks, szHeight + 8 * CountborderTicks)
                 e.Graphics.FillRectangle(Brushes.LightYellow, posPeople.X - 3 * CountborderTicks, posPeople.Y - 3 * CountborderTicks, szWidth + 6 * CountborderTicks, szHeight + 6 * CountborderTicks)
                 e.Graphics.FillRectangle(Brushes.BurlyWood, posPeople.X - 2 * CountborderTicks, posPeople.Y - 2 * CountborderTicks, szWidth + 4 * CountborderTicks, szHeight + 4 * CountborderTicks)

@@ -724,7 +724,7 @@ Partial Class BUMain
         Me.lblFilter.ForeColor = System.Drawing.Color.MidnightBlue
         Me.lblFilter.Location = New System.Drawing.Point(6, 4)
         Me.lblFilter.Name = "lblFilter"
-        Me.lblFilter.Size = New System.Drawing.Size(135, DOC_WID_Allg)
+        Me.lblFilter.Size = New System.Drawing.Size(135, 15)
         Me.lblFilter.TabIndex = 17
         Me.lblFilter.Text = "keine Daten gefunden!"
         '
@@ -1219,7 +1219,7 @@ Partial Class BUMain
         '
         Me.panNoDataSource.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.panNoDataSource.Controls.Add(Me.Label38)
-        Me.panNoDataSource.Location = New System.Drawing.Point(18, DOC_WID_Allg)
+        Me.panNoDataSource.Location = New System.Drawing.Point(18, 15)
         Me.panNoDataSource.Name = "panNoDataSource"
         Me.panNoDataSource.Size = New System.Drawing.Size(576, 56)
         Me.panNoDataSource.TabIndex = 7
@@ -1229,7 +1229,7 @@ Partial Class BUMain
         Me.Label38.AutoSize = True
         Me.Label38.Font = New System.Drawing.Font("Arial", 14.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label38.ForeColor = System.Drawing.Color.Firebrick
-        Me.Label38.Location = New System.Drawing.Point(DOC_WID, 5)
+        Me.Label38.Location = New System.Drawing.Point(10, 5)
         Me.Label38.Name = "Label38"
         Me.Label38.Size = New System.Drawing.Size(557, 46)
         Me.Label38.TabIndex = 1
