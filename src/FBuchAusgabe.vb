@@ -58,10 +58,10 @@ Public Class FBuchAusgabe
             ' Column lookup ignores case here, so "wert" finds the column "Wert".
             cmbVergabetyp.ValueMember = "wert"
             cmbVergabetyp.DataSource = tab
-            ' With this customer setting, value 3 is preselected and free entry is switched on.
+            ' With this customer setting, Schenkung is preselected and free entry is switched on.
             ' That fires CheckedChanged, which unchecks and locks the report option.
             If ISH.PropertyService.[Get](Of String)("RKVView.Costumer", "TORTERIO") = "DRARALIO" Then
-                cmbVergabetyp.SelectedValue = 3
+                cmbVergabetyp.SelectedValue = CInt(EnumVergabetyp.Schenkung)
                 chkFreieEingabe.Checked = True
             End If
 

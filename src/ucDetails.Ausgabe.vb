@@ -288,12 +288,12 @@ Partial Public Class ucDetails
             Dim checkPolicy As LROOESecurityPolicy
 
             ' Abfrage der Berechtigungen
-            checkPolicy = LROOESecurityProvider.GetInheritedSecPolicy("Buechermanagement")
+            checkPolicy = LROOESecurityProvider.GetInheritedSecPolicy(BUMain.ProvidedName)
 
             ' Documents are keyed by "Buecher-" plus the inventory number. Dialog write access
             ' comes from the inherited Buechermanagement policy, while the add link and remove
             ' column follow m_SecPol.
-            Dim frmDocuments As ISH.BLL.LROOE.FDoc = New FDoc(m_ds, m_PlugInManager, 2085, 15, "Buecher-" & m_Row("invnr"), checkPolicy.AllowWrite)
+            Dim frmDocuments As ISH.BLL.LROOE.FDoc = New FDoc(m_ds, m_PlugInManager, BUMain.DOC_CAT, BUMain.DOC_WID_Allg, "Buecher-" & m_Row("invnr"), checkPolicy.AllowWrite)
             frmDocuments.UseDatabaseForDocuments = True
             If m_SecPol.AllowWrite Then
                 frmDocuments.ShowAddLink = True

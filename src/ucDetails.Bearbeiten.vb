@@ -308,9 +308,9 @@ Partial Public Class ucDetails
   Private Sub cmdNewImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdNewImage.Click
     Try
 
-      ' Category 2085 and wid 10 must match the values in GetDocumentIDByInventarnr, or the new
+      ' The category and wid must match the values in GetDocumentIDByInventarnr, or the new
       ' picture is never found by invnr.
-      Dim f As New FDoc(m_ds, m_PlugInManager, 2085, 10, CStr(m_Row("invnr")), True)
+      Dim f As New FDoc(m_ds, m_PlugInManager, BUMain.DOC_CAT, BUMain.DOC_WID, CStr(m_Row("invnr")), True)
       f.DocServerPath = PropertyService.Get("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
       f.DocServerVerifyPath = PropertyService.Get("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
       f.DocServerTimeOut = PropertyService.Get("RKVView.Documents.Timeout", 120)
@@ -491,7 +491,7 @@ Partial Public Class ucDetails
   ''' </summary>
   Public Shared Function GetDocumentIDByInventarnr(ByVal ds As ISHDataSource, ByVal inventarnr As String) As Integer
     Try
-      Dim sql As String = "select docid from t_doc_ext where categoryid=" & 2085 & " and wid=" & 10 & " and rkv_id='" & Replace(inventarnr, "'", "''") & "'"
+      Dim sql As String = "select docid from t_doc_ext where categoryid=" & BUMain.DOC_CAT & " and wid=" & BUMain.DOC_WID & " and rkv_id='" & Replace(inventarnr, "'", "''") & "'"
       Dim row As DataRow = ds.GetFirstRow(sql)
       If row IsNot Nothing Then
         Return CInt(row("docid"))

@@ -31,7 +31,7 @@ Partial Public Class ucDetails
         m_ds = ds
         m_SecPol = SecPol
         ' Lending and return use their own policy, separate from the one passed in.
-        m_SecPol_EingabeAusgabe = LROOESecurityProvider.GetInheritedSecPolicy("Buechermanagement_EingabeAusgabe")
+        m_SecPol_EingabeAusgabe = LROOESecurityProvider.GetInheritedSecPolicy(BUMain.ProvidedName_EingabeAusgabe)
         m_ModeNew = ModeNew
         m_PlugInManager = PluginManager
         InitFields(Me)
@@ -170,7 +170,7 @@ Partial Public Class ucDetails
                 ' forward loop would skip the row after each removal.
                 For i = dt_ident.Rows.Count - 1 To 0 Step -1
                     Dim r = dt_ident.Rows(i)
-                    Dim sp As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Buechermanagement", r.Item("objid").ToString)
+                    Dim sp As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend(BUMain.ProvidedName, r.Item("objid").ToString)
                     If Not sp.AllowRead Then
                         dt_ident.Rows.RemoveAt(i)
                     End If
@@ -225,7 +225,7 @@ Partial Public Class ucDetails
                 If m_SecPol.GroupLevel >= 500 Then
                     Dim ids = ISH.BLL.FMCommon.GetGroupIdsByUserID(m_ds, LROOESecurityProvider.CurrentUser.ID)
                     For Each r As DataRow In dt.Rows
-                        Dim sp As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Buechermanagement", r.Item("liegid") & "")
+                        Dim sp As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicyProjectDependend(BUMain.ProvidedName, r.Item("liegid") & "")
                         ' rechtegruppen is a list separated by semicolons. "3;7" gives "3" and
                         ' "7", and an empty value gives no groups.
                         Dim bibl_groups As String() = r.Item("rechtegruppen").ToString.Split(";".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
