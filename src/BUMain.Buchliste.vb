@@ -68,7 +68,7 @@ Partial Public Class BUMain
             End If
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(GarlaRen.BUMain), "Fehler beim Laden der Berechtigung " & vbNewLine & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(BUMain), "Fehler beim Laden der Berechtigung " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -157,7 +157,7 @@ Partial Public Class BUMain
             cmbFilter.DataSource = datumartTab
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(GarlaRen.BUMain), "Fehler beim Befüllen der Filtercombo " & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(BUMain), "Fehler beim Befüllen der Filtercombo " & ex.Message, ex)
         End Try
     End Sub
 
@@ -211,10 +211,9 @@ Partial Public Class BUMain
                 End If
 
             Next
-            Dim outTab As New DataTable
             ' Clone copies only the schema, so the location column of outTab stays empty and
             ' only distinctwert is filled.
-            outTab = myInvTable.Clone
+            Dim outTab As DataTable = myInvTable.Clone
             For Each element As String In _Data
                 Dim row As DataRow = outTab.NewRow()
                 row("distinctwert") = element
@@ -229,7 +228,7 @@ Partial Public Class BUMain
             cmbFilterKategorie.DataSource = outTab
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(GarlaRen.BUMain), "Fehler beim Laden der Kategorie " & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(BUMain), "Fehler beim Laden der Kategorie " & ex.Message, ex)
         End Try
     End Sub
 
@@ -246,7 +245,7 @@ Partial Public Class BUMain
 
 
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(GarlaRen.BUMain), "Fehler beim Laden der Typ " & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(BUMain), "Fehler beim Laden der Typ " & ex.Message, ex)
         End Try
     End Sub
 

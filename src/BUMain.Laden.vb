@@ -76,7 +76,7 @@ Partial Public Class BUMain
         InitializeControlState()
 
         ' ContainerForm must already be set by the host when Load fires, or this line throws.
-        AddHandler CType(Me, IPlugIn).ContainerForm.FormClosing, AddressOf ContainerFormClosing
+        AddHandler ContainerForm.FormClosing, AddressOf ContainerFormClosing
         ' This is a shared event, so the handler stays attached after this control is gone unless
         ' it is removed again.
         AddHandler XMLProject.ActiveProjectChanged, AddressOf ActiveProjectChanged

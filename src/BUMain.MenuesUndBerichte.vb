@@ -44,8 +44,7 @@ Partial Public Class BUMain
         ' located by its ID.
         m_Inventar.Rows.Add(ucDet.NewRow)
 
-        Dim iResult As DialogResult
-        iResult = oFrm.ShowDialog()
+        oFrm.ShowDialog()
 
         If ucDetails.NeuLaden Then
             DataGridViewServiceProvider.Fill(Me.dgInv, m_Inventar)
@@ -446,8 +445,7 @@ Partial Public Class BUMain
                     ' full-colour original is disposed at once.
                     Dim oBitmap2 As Bitmap = oBitmap.Clone(New Rectangle(0, 0, oBitmap.Width, oBitmap.Height), Imaging.PixelFormat.Format1bppIndexed)
                     oBitmap.Dispose()
-                    Dim ms As Object
-                    ms = New MemoryStream
+                    Dim ms As New MemoryStream
                     oBitmap2.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
                     Dim barSave(ms.Length - 1) As Byte
                     ' Save leaves the stream at its end, so it is rewound before the bytes are

@@ -63,11 +63,8 @@ Public Class FBuchRueckgabe
 
     Private Sub cmdRueckgabe_Click(sender As Object, e As EventArgs) Handles cmdRueckgabe.Click
         Try
-            Dim rueckgabeCount As Integer = 0
-
             For Each trvNode As TreeNode In Me.TRVRueckgabe.Nodes
                 If trvNode.Checked = True Then
-                    rueckgabeCount = rueckgabeCount + 1
                     Dim dr As DataRow = CType(trvNode.Tag, DataRow)
                     ' Each ticked holder is returned by its own call, all sharing the same note
                     ' and date.

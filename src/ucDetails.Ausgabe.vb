@@ -15,8 +15,8 @@ Partial Public Class ucDetails
     ''' </summary>
     Private Sub cmdRueckgabe_Click(sender As Object, e As EventArgs) Handles cmdRueckgabe.Click
         Try
-            Dim result = DBLayer.BuchVerleihenRueckgabe(m_ds, m_Row("id"), 0)
-            Dim result2 = DBLayer.SetRueckgabedatum(m_ds, m_Row("id"), dtpTatRueckgabe.Value)
+            DBLayer.BuchVerleihenRueckgabe(m_ds, m_Row("id"), 0)
+            DBLayer.SetRueckgabedatum(m_ds, m_Row("id"), dtpTatRueckgabe.Value)
             ' The history entry uses the date from the lending picker and the borrower name, so it
             ' must run before both are cleared below.
             DBLayer.InsertBuchAktion(m_ds, m_Row("id"), CDate(dtpVerleih.Value.ToString()), "Rückgabe", txtEntlehner.Text.ToString())

@@ -73,7 +73,6 @@ Partial Public Class ucDetails
         Try
             If m_ModeNew Then
                 Me.ParentForm.SuspendLayout()
-                Dim oldheightoverview = tpOverview.Height
                 'beim loaded event ist das control-height noch mit dem tpoverview-height identisch??
                 Me.Height = 770
                 tabMain.Visible = False
