@@ -302,7 +302,7 @@ Partial Public Class BUMain
             For Each element As ISHGBase In m_SelectCache
                 Dim img As Image = m_ImageCache.Item(element.RKVId)
 
-                Dim posPeople As PointF = doc.TransformPoint(element)
+                Dim posBild As PointF = doc.TransformPoint(element)
                 ' The transform is cloned before it is rotated and restored after each image,
                 ' so every image rotates only about its own anchor point.
                 Dim oldMatrix As Drawing2D.Matrix = e.Graphics.Transform.Clone
@@ -315,12 +315,12 @@ Partial Public Class BUMain
                 Dim szHeight As Integer = doc.TransformDist2d((2.5 / img.Width * img.Height), 0)
                 Dim margin As Integer = doc.TransformDist2d(0.3, 0)
 
-                posPeople.X = posPeople.X + margin
-                posPeople.Y = posPeople.Y + margin
+                posBild.X = posBild.X + margin
+                posBild.Y = posBild.Y + margin
 
                 ' Converts the rotation from radians to degrees. For example, 1.57 gives about
                 ' 90°.
-                newMatrix.RotateAt(doc.Rotation / 3.14 * 180, New PointF(posPeople.X, posPeople.Y))
+                newMatrix.RotateAt(doc.Rotation / 3.14 * 180, New PointF(posBild.X, posBild.Y))
                 e.Graphics.Transform = newMatrix
 
                 Dim CountborderTicks As Integer = 1
@@ -328,12 +328,12 @@ Partial Public Class BUMain
                 ' Five nested rectangles are drawn largest first, each inset by one more step,
                 ' so they show as brown, burlywood, light yellow, burlywood and brown rings
                 ' around the image.
-                e.Graphics.FillRectangle(Brushes.Brown, posPeople.X - 5 * CountborderTicks, posPeople.Y - 5 * CountborderTicks, szWidth + 10 * CountborderTicks, szHeight + 10 * CountborderTicks)
-                e.Graphics.FillRectangle(Brushes.BurlyWood, posPeople.X - 4 * CountborderTicks, posPeople.Y - 4 * CountborderTicks, szWidth + 8 * CountborderTicks, szHeight + 8 * CountborderTicks)
-                e.Graphics.FillRectangle(Brushes.LightYellow, posPeople.X - 3 * CountborderTicks, posPeople.Y - 3 * CountborderTicks, szWidth + 6 * CountborderTicks, szHeight + 6 * CountborderTicks)
-                e.Graphics.FillRectangle(Brushes.BurlyWood, posPeople.X - 2 * CountborderTicks, posPeople.Y - 2 * CountborderTicks, szWidth + 4 * CountborderTicks, szHeight + 4 * CountborderTicks)
-                e.Graphics.FillRectangle(Brushes.Brown, posPeople.X - 1 * CountborderTicks, posPeople.Y - 1 * CountborderTicks, szWidth + 2 * CountborderTicks, szHeight + 2 * CountborderTicks)
-                e.Graphics.DrawImage(img, posPeople.X, posPeople.Y, szWidth, szHeight)
+                e.Graphics.FillRectangle(Brushes.Brown, posBild.X - 5 * CountborderTicks, posBild.Y - 5 * CountborderTicks, szWidth + 10 * CountborderTicks, szHeight + 10 * CountborderTicks)
+                e.Graphics.FillRectangle(Brushes.BurlyWood, posBild.X - 4 * CountborderTicks, posBild.Y - 4 * CountborderTicks, szWidth + 8 * CountborderTicks, szHeight + 8 * CountborderTicks)
+                e.Graphics.FillRectangle(Brushes.LightYellow, posBild.X - 3 * CountborderTicks, posBild.Y - 3 * CountborderTicks, szWidth + 6 * CountborderTicks, szHeight + 6 * CountborderTicks)
+                e.Graphics.FillRectangle(Brushes.BurlyWood, posBild.X - 2 * CountborderTicks, posBild.Y - 2 * CountborderTicks, szWidth + 4 * CountborderTicks, szHeight + 4 * CountborderTicks)
+                e.Graphics.FillRectangle(Brushes.Brown, posBild.X - 1 * CountborderTicks, posBild.Y - 1 * CountborderTicks, szWidth + 2 * CountborderTicks, szHeight + 2 * CountborderTicks)
+                e.Graphics.DrawImage(img, posBild.X, posBild.Y, szWidth, szHeight)
 
                 e.Graphics.Transform = oldMatrix
 
@@ -344,7 +344,7 @@ Partial Public Class BUMain
 #End Region
 
 #Region "Events und Funktionen"
-    Private Sub LIGMan_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
+    Private Sub BUMain_Resize(sender As System.Object, e As System.EventArgs) Handles Me.Resize
 
         ' Centers the no-data panel and the no-rights label. Integer conversion of the halves
         ' may shift them by a pixel.
@@ -575,7 +575,7 @@ Partial Public Class BUMain
     End Function
 
 
-    Private Sub dgLIG_RowHeaderMouseClick(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgInv.RowHeaderMouseClick
+    Private Sub dgInv_RowHeaderMouseClick(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgInv.RowHeaderMouseClick
 
     End Sub
 

@@ -71,7 +71,7 @@ Partial Public Class BUMain
     ''' The order matters: CheckDataSource assigns m_ds, which CreateCategory, CreateWord, ucDetails
     ''' and the loaders below all use, so it must run first.
     ''' </summary>
-    Public Sub LIGMan_OnLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Public Sub BUMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         InitializeControlState()
 

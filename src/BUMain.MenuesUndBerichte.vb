@@ -230,7 +230,7 @@ Partial Public Class BUMain
     Private Sub cmbFilterKategorie_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbFilterKategorie.SelectedIndexChanged
     End Sub
 
-    Private Sub dtpFilter_ValueChanged(sender As Object, e As EventArgs) Handles dtpFilterVon.ValueChanged
+    Private Sub dtpFilterVon_ValueChanged(sender As Object, e As EventArgs) Handles dtpFilterVon.ValueChanged
         If cmbFilter.SelectedValue <> -1 Then LoadData()
     End Sub
 

@@ -102,7 +102,7 @@ Partial Public Class BUMain
     End Sub
 
 #End Region
-    Private Sub cmdPersZuBuch_Click(sender As Object, e As EventArgs) Handles cmdPersRuckgabe.Click
+    Private Sub cmdPersRuckgabe_Click(sender As Object, e As EventArgs) Handles cmdPersRuckgabe.Click
         Try
             Dim sel As DataGridViewSelectedRowCollection = dgPersonal.SelectedRows
             ' sel(0) needs a selected row. With none, indexing throws and the error goes through

@@ -292,12 +292,12 @@ Partial Public Class ucDetails
       spalten.AddNeueSpalte("colKostenID", "Kostenstellen ID", "KostenID", 80, DataGridViewAutoSizeColumnMode.None)
       spalten.AddNeueSpalte("colKostenName", "Kostenstellen", "name", 180, DataGridViewAutoSizeColumnMode.Fill)
       spalten.AddNeueSpalte("colKostenBeschreibung", "Beschreibung", "beschreibung", 180, DataGridViewAutoSizeColumnMode.Fill)
-      Dim dtTest As DataTable = FMKostenLayer.GetAlleKostenstellen(m_ds, False)
-      Dim fTest As New FAuswahl(m_ds, "Auswahl Kostenstellen", Icon.FromHandle(My.Resources.PlugInIcon.GetHicon), "Auswahl Kostenstellen", dtTest, spalten, "Kostenid")
-      fTest.StartPosition = FormStartPosition.CenterParent
+      Dim dtKostenstellen As DataTable = FMKostenLayer.GetAlleKostenstellen(m_ds, False)
+      Dim frmAuswahl As New FAuswahl(m_ds, "Auswahl Kostenstellen", Icon.FromHandle(My.Resources.PlugInIcon.GetHicon), "Auswahl Kostenstellen", dtKostenstellen, spalten, "Kostenid")
+      frmAuswahl.StartPosition = FormStartPosition.CenterParent
       ' Abbrechen lässt die gewählte Kostenstelle stehen.
-      If fTest.ShowDialog() = DialogResult.OK Then cmbKostenstellen.SelectedValue = fTest.AuswahlString
-      fTest.Dispose()
+      If frmAuswahl.ShowDialog() = DialogResult.OK Then cmbKostenstellen.SelectedValue = frmAuswahl.AuswahlString
+      frmAuswahl.Dispose()
     Catch ex As Exception
       LogHandler.ShowError(GetType(ucDetails), "Fehler bei der Auswahl " & ex.Message, ex)
     End Try

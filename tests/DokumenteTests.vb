@@ -52,7 +52,7 @@ Public Class DokumenteTests
     <Fact>
     Public Sub StartLegtKategorieUndWoerterNurEinmalAn()
         Using host As New TestHost()
-            host.Main.LIGMan_OnLoad(Nothing, Nothing)
+            host.Main.BUMain_Load(Nothing, Nothing)
             Assert.Equal(1, CInt(host.ds.GetValue("select count(*) from T_HOST_DOC_CATEGORY where categoryid=2085")))
             Assert.Equal("10,15", String.Join(",", host.ds.RunQuery("select wid from T_HOST_DOC_WORD where categoryid=2085 order by wid").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
         End Using
