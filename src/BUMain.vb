@@ -16,7 +16,7 @@ Imports ISH.ADGV
 Imports Microsoft.Reporting.WinForms
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 <PlugInInfo("Büchermanagement", False, "Büchermanagement")>
-<SecurityInfo({"Buechermanagement"})>
+<SecurityInfo({BUMain.ProvidedName})>
 Partial Public Class BUMain
     Inherits ISH.PlugInLib.AbstractPlugInUC
 
@@ -113,9 +113,8 @@ Partial Public Class BUMain
 
 #Region "Konstanten"
     ''' <summary>
-    ''' Must stay identical to the name in the SecurityInfo attribute above. An attribute cannot
-    ''' refer to this constant, so the string is typed twice and a rename has to change both. The
-    ''' umlaut spelling in PlugInInfo is only the display name and is not this key.
+    ''' The policy name of the SecurityInfo attribute above. The umlaut spelling in PlugInInfo is
+    ''' only the display name and is not this key.
     ''' </summary>
     Public Const ProvidedName As String = "Buechermanagement"
     ''' <summary>
